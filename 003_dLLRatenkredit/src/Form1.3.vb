@@ -1,0 +1,8 @@
+Imports C1.C1Excel
+Imports C1.C1Pdf
+Imports System.Drawing.Printing
+
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+End Class
