@@ -2,7 +2,7 @@
 Imports System.Globalization.CultureInfo
 Imports C1.Win.C1Input
 #End Region
-Module Module1
+Public Module Module1
     Public dat1 As Date
     Public dat2 As Date
     Public dat4 As Date
@@ -96,7 +96,7 @@ Module Module1
 #End Region
 End Module
 
-Module Module5
+Public Module Module5
     Public G_B_Zins As Double
     Public G_B_Zinsbeginn As Date
     Public G_Kreditdatum As Date
@@ -116,6 +116,7 @@ Module Module5
     Public GB_combo6_index As Short
     Public GB_combo5_Text As String
     Public GB_combo6_Text As String
+    Public effBerArt As Byte
     Public TooltippActive As Boolean
     Public Situ2 As Short
     Public Situ1 As Short

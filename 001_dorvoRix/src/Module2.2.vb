@@ -1,4 +1,4 @@
-Partial Module Module2
+Partial Public Module Module2
 
     ''' <summary>
     ''' Writes repayment dates into column 2 from row startzeile on, with type code 5 in column 3

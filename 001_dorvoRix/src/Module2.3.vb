@@ -1,4 +1,4 @@
-Partial Module Module2
+Partial Public Module Module2
 
 
     Public Sub Gebührentermine(ByRef fg As C1.Win.C1FlexGrid.C1FlexGrid, _

@@ -1,4 +1,4 @@
-Partial Module Module2
+Partial Public Module Module2
 
     Public Sub Tilgungsplan_negativeTilgung(ByRef fg As C1.Win.C1FlexGrid.C1FlexGrid, ByVal Darlehensart As Byte, ByVal Tilgungsaussetzung As Byte, ByVal Tilgungsdatum As Date, ByVal abbruch As Integer, ByVal DeltaletzteRate_Proz As Single)
 

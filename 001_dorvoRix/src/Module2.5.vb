@@ -3,7 +3,7 @@ Imports C1.C1Pdf
 Imports C1.C1Excel
 Imports System.Windows.Forms.Cursors
 
-Partial Module Module2
+Partial Public Module Module2
 
     ''' <summary>
     ''' Recomputes fg in place, row by row from row 1, and each row builds on the row above. Column

@@ -1,4 +1,4 @@
-Partial Module Module2
+Partial Public Module Module2
 
     ''' <summary>
     ''' Copies fgZ into fg row by row from row 1 on; fg takes the row count of fgZ.

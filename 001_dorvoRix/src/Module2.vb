@@ -2,7 +2,7 @@ Imports C1.Win.C1FlexGrid
 Imports System.Runtime.InteropServices.Marshal
 Imports C1.C1Excel
 
-Partial Module Module2
+Partial Public Module Module2
     Public Sub sortiergrid(ByRef fgsort As C1.Win.C1FlexGrid.C1FlexGrid, ByVal spalte As Integer)
 
         ' sortiert alle Zeilen mit Datum aufsteigend
