@@ -129,6 +129,8 @@ Public Class BerechnenButton
             If Diszins.Text = "" Then
                 Diszins.Value = 0
             End If
+            GB_Diszins = Diszins.Value
+            GB_combo5_index = Combo5.SelectedIndex
         End If
         datok = True
     End Sub

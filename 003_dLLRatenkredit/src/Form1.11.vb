@@ -13,13 +13,12 @@ Partial Public Class Form1
 
 	Private Sub Barwertberechnung()
 		Try
-			Dim Berechnen As New BerechnenButton, _Barwertuebersicht As New BerechnenButton
 			fgBarwerttableau.Clear()
-			BWZi = _Barwertuebersicht.Diszins.Value
+			BWZi = GB_Diszins
 
-			' fgVW(20,1) selects the present value method. Any value outside 0 to 4 leaves Barwert
-			' at its previous value.
-			Select Case fgVW(20, 1)
+			' The method the dialog chose. Any value outside 0 to 4 leaves Barwert at its previous
+			' value.
+			Select Case GB_combo5_index
 				Case 0
 					BarwertPangVAlt(fgeffzins, BWZi, "", 1, Barwert, fgBarwerttableau)
 				Case 1
@@ -35,7 +34,7 @@ Partial Public Class Form1
 			runden(Barwert, 2)
 			' The present value row of the short result grid is only filled for action 5.
 			If BerechnenAktion = 5 Then
-				fgErgebnisKurz(24, 1) = "Barwert " & _Barwertuebersicht.Diszins.Text & " %"
+				fgErgebnisKurz(24, 1) = "Barwert " & GB_Diszins & " %"
 				fgErgebnisKurz(24, 2) = Format(Barwert, "###,#0.00 €")
 				fgErgebnisKurz.Rows(24).Height = 20
 			End If

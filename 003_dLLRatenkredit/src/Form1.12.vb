@@ -11,6 +11,13 @@ Partial Public Class Form1
     ''' Present value of the schedule at the caller's rate Abzi, method AIDB.
     ''' </summary>
     Private Sub Barwert_Berechnen()
-        Throw New NotImplementedException("Issue 6: present value for Datenübernahme (Barwert_Berechnen)")
+        Dim c As C1.Win.C1FlexGrid.CellRange
+        fgBarwerttableau.Clear()
+        BWZi = Abzi
+        BarwertAIDBBAR(fgeffzins, BWZi, "", 1, Barwert, fgBarwerttableau)
+        runden(Barwert, 2)
+        fgBarwerttableau.Row = fgBarwerttableau.Rows.Count - 1
+        c = fgBarwerttableau.GetCellRange(fgBarwerttableau.Rows.Count - 1, 8, fgBarwerttableau.Rows.Count - 1, 8)
+        c.Style = fgBarwerttableau.Styles("yellow")
     End Sub
 End Class

@@ -40,12 +40,27 @@ Namespace C1.Win.C1FlexGrid
             End Sub
         End Structure
 
+        ' Scroll bars that never take the focus, so scrolling does not make the grid lose it.
+        Private Class GridVScrollBar
+            Inherits VScrollBar
+            Public Sub New()
+                SetStyle(ControlStyles.Selectable, False)
+            End Sub
+        End Class
+
+        Private Class GridHScrollBar
+            Inherits HScrollBar
+            Public Sub New()
+                SetStyle(ControlStyles.Selectable, False)
+            End Sub
+        End Class
+
         Private ReadOnly _rows As RowCollection
         Private ReadOnly _cols As ColumnCollection
         Private ReadOnly _styles As CellStyleCollection
         Private ReadOnly _printer As GridPrinter
-        Private ReadOnly _vBar As New VScrollBar()
-        Private ReadOnly _hBar As New HScrollBar()
+        Private ReadOnly _vBar As New GridVScrollBar()
+        Private ReadOnly _hBar As New GridHScrollBar()
 
         ' Cursor cell and the other corner of the selection.
         Private _row As Integer
@@ -1180,15 +1195,25 @@ Namespace C1.Win.C1FlexGrid
         End Sub
 
         ' Closes the editor; with commit the typed text (if changed) goes into the cell first.
-        ' LeaveCell is raised when the editor closes.
-        Private Sub EndEdit(commit As Boolean)
+        ' LeaveCell is raised when the editor closes, unless the caller moves the cursor next.
+        Private Sub EndEdit(commit As Boolean, Optional raiseLeave As Boolean = True)
             If Not _editing Then Return
             _editing = False
             Invalidate()
             If commit AndAlso _editText <> _editStartText AndAlso _row < _rows.Count AndAlso _col < _cols.Count Then
                 SetData(_row, _col, _editText)
             End If
-            RaiseEvent LeaveCell(Me, EventArgs.Empty)
+            If raiseLeave Then RaiseEvent LeaveCell(Me, EventArgs.Empty)
+        End Sub
+
+        ' Enter, Tab and the arrows in the editor: commit, then move (the move raises LeaveCell;
+        ' when the cursor cannot move it is raised here).
+        Private Sub CommitAndMove(move As Action)
+            Dim row As Integer = _row
+            Dim col As Integer = _col
+            EndEdit(True, False)
+            move()
+            If _row = row AndAlso _col = col Then RaiseEvent LeaveCell(Me, EventArgs.Empty)
         End Sub
 
         Private Sub CancelEdit()
@@ -1214,19 +1239,15 @@ Namespace C1.Win.C1FlexGrid
                 e.Handled = True
                 Select Case e.KeyCode
                     Case Keys.Enter
-                        EndEdit(True)
-                        If _keyActionEnter = KeyActionEnum.MoveAcross Then MoveAcross(False) Else MoveBy(1, 0)
+                        CommitAndMove(Sub() If _keyActionEnter = KeyActionEnum.MoveAcross Then MoveAcross(False) Else MoveBy(1, 0))
                     Case Keys.Tab
-                        EndEdit(True)
-                        MoveAcross(e.Shift)
+                        CommitAndMove(Sub() MoveAcross(e.Shift))
                     Case Keys.Escape
                         EndEdit(False)
                     Case Keys.Up
-                        EndEdit(True)
-                        MoveBy(-1, 0)
+                        CommitAndMove(Sub() MoveBy(-1, 0))
                     Case Keys.Down
-                        EndEdit(True)
-                        MoveBy(1, 0)
+                        CommitAndMove(Sub() MoveBy(1, 0))
                     Case Keys.Left
                         _editCaret = Math.Max(0, _editCaret - 1)
                     Case Keys.Right
