@@ -74,7 +74,6 @@ Namespace C1.Win.C1FlexGrid
         Private _viewHeight As Integer
         Private _layoutDirty As Boolean = True
         Private _updatingBars As Boolean
-        Private _initializing As Boolean
         Private _dragging As Boolean
 
         ' In-place editor: the text being typed into the cursor cell and the caret in it.
@@ -703,12 +702,12 @@ Namespace C1.Win.C1FlexGrid
             Return TextAlignEnum.GeneralCenter
         End Function
 
+        ''' <summary>Called by the designers before their settings; the grid needs no preparation.</summary>
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-            _initializing = True
         End Sub
 
+        ''' <summary>Called by the designers after their settings: the layout is worked out again.</summary>
         Public Sub EndInit() Implements ISupportInitialize.EndInit
-            _initializing = False
             LayoutChanged()
         End Sub
 
@@ -1039,7 +1038,8 @@ Namespace C1.Win.C1FlexGrid
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             EnsureLayout()
             Dim g As Graphics = e.Graphics
-            g.FillRectangle(SystemBrushes.AppWorkspace, ClientRectangle)
+            ' The area right of and below the cells has the colour of the form around it.
+            g.FillRectangle(SystemBrushes.Control, ClientRectangle)
             Dim rowBands As List(Of Band) = VisibleBands(FixedRows(), _topRow, _rows.Count, _viewHeight, AddressOf RowHeight)
             Dim colBands As List(Of Band) = VisibleBands(FixedCols(), _leftCol, _cols.Count, _viewWidth, AddressOf ColWidth)
             g.SetClip(New Rectangle(0, 0, _viewWidth, _viewHeight))
@@ -1047,9 +1047,8 @@ Namespace C1.Win.C1FlexGrid
                 DrawRow(g, band, colBands, Font, False)
             Next
             g.ResetClip()
-            If _vBar.Visible AndAlso _hBar.Visible Then
-                g.FillRectangle(SystemBrushes.Control, _viewWidth, _viewHeight, ClientSize.Width - _viewWidth, ClientSize.Height - _viewHeight)
-            End If
+            ' A thin frame shows where the grid ends.
+            g.DrawRectangle(SystemPens.ControlDark, 0, 0, ClientSize.Width - 1, ClientSize.Height - 1)
         End Sub
 
         ''' <summary>Draws one row's cells (on screen, or on a page when printing). Rows that may
@@ -1100,11 +1099,12 @@ Namespace C1.Win.C1FlexGrid
             Dim value As Object = gridRow.Data(col)
             If editingHere Then
                 DrawEditor(g, textRect, font)
-            ElseIf TypeOf value Is Boolean AndAlso Not isFixed Then
+            ElseIf Not isFixed AndAlso (TypeOf value Is Boolean OrElse (value Is Nothing AndAlso _cols.Items(col).DataType Is GetType(Boolean))) Then
                 Dim box As Integer = Math.Min(13, Math.Min(rect.Width, rect.Height) - 2)
                 If box > 2 Then
                     Dim boxRect As New Rectangle(rect.X + (rect.Width - box) \ 2, rect.Y + (rect.Height - box) \ 2, box, box)
-                    ControlPaint.DrawCheckBox(g, boxRect, If(CBool(value), ButtonState.Checked Or ButtonState.Flat, ButtonState.Flat))
+                    Dim checked As Boolean = TypeOf value Is Boolean AndAlso CBool(value)
+                    ControlPaint.DrawCheckBox(g, boxRect, If(checked, ButtonState.Checked Or ButtonState.Flat, ButtonState.Flat))
                 End If
             Else
                 Dim text As String = DisplayText(row, col)
