@@ -37,14 +37,15 @@ Public Module Oberfläche
     End Sub
 
     ''' <summary>
-    ''' Runs aktion; while it runs, every newly shown form is passed to antwort.
+    ''' Runs aktion; while it runs, every newly shown form is passed to antwort, after the timer's
+    ''' tick, so that a dialog the answer opens is answered too.
     ''' </summary>
     Public Sub MitDialogen(ByVal aktion As Action, ByVal antwort As Action(Of Form))
         Dim gesehen As New HashSet(Of Form)
         Dim t As New System.Windows.Forms.Timer With {.Interval = 300}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.Visible AndAlso f.Modal AndAlso gesehen.Add(f) Then antwort(f)
+                                   If f.Visible AndAlso f.Modal AndAlso gesehen.Add(f) Then f.BeginInvoke(antwort, f)
                                Next
                            End Sub
         t.Start()
@@ -55,6 +56,11 @@ Public Module Oberfläche
             t.Dispose()
         End Try
     End Sub
+
+    ' The text of a message box: Mono's message box draws it and keeps it in msgbox_text.
+    Public Function Meldungstext(ByVal f As Form) As String
+        Return Convert.ToString(Feld(f, "msgbox_text"))
+    End Function
 
     Public Function Element(Of T As Control)(ByVal f As Control, ByVal name As String) As T
         Return CType(f.Controls.Find(name, True)(0), T)

@@ -22,6 +22,31 @@ Public Class StartTests
         Assert.Equal({"dorvoRix.Form1:Testversion", "dLL_Ratenkredit.Form1:Testversion"}, geöffnet)
     End Sub
 
+    ' No key scheme is in the program: any code leaves it a Testversion, and the dialog says so.
+    <Fact>
+    Public Sub Freischaltcode_lässt_die_Testversion_bestehen()
+        Dim meldung As String = Nothing
+        AufUI(Sub()
+                  Dim start As New Kredit_Gesamt.Form1
+                  start.Show()
+                  MitDialogen(Sub() CType(Feld(start, "FreischaltcodeEingebenToolStripMenuItem"), ToolStripMenuItem).PerformClick(),
+                              Sub(f)
+                                  If TypeOf f Is Kredit_Gesamt.Form34 Then
+                                      Element(Of TextBox)(f, "TextBox1").Text = "Max"
+                                      Element(Of TextBox)(f, "TextBox3").Text = "1234-5678"
+                                      Element(Of Button)(f, "OK_Button").PerformClick()
+                                  Else
+                                      meldung = Meldungstext(f)
+                                      f.Controls.OfType(Of Button)().First().PerformClick()
+                                  End If
+                              End Sub)
+                  start.Close()
+              End Sub)
+        Assert.False(dorvoRix.Vollversion)
+        Assert.Equal("Max", dorvoRix.Reg(1))
+        Assert.Contains("Testversion", meldung)
+    End Sub
+
     <Fact>
     Public Sub Einzelkredit_lädt_mit_den_Vorgaben_von_neu()
         AufUI(Sub()
