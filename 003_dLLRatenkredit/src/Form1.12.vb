@@ -20,4 +20,11 @@ Partial Public Class Form1
         c = fgBarwerttableau.GetCellRange(fgBarwerttableau.Rows.Count - 1, 8, fgBarwerttableau.Rows.Count - 1, 8)
         c.Style = fgBarwerttableau.Styles("yellow")
     End Sub
+
+    ''' <summary>
+    ''' A new choice of the value to solve for makes the shown result stale.
+    ''' </summary>
+    Private Sub ComboN_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboN.SelectedIndexChanged
+        GroupBoxE1.Visible = False
+    End Sub
 End Class
