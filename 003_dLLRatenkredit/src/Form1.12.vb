@@ -285,4 +285,32 @@ Partial Public Class Form1
     Private Sub ComboN_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboN.SelectedIndexChanged
         GroupBoxE1.Visible = False
     End Sub
+
+    ''' <summary>
+    ''' Detailberechnung: the side calculation's credit as a Profi calculation with given rates.
+    ''' As in Nebenrechnungen, Kredit is paid out today and the Laufmona rates follow monthly from
+    ''' one month later; the Bearbeitungskosten are in the rates.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Dim t, s As Integer
+        Combo13.SelectedIndex = 1
+        DBetrag.Value = Kredit.Value
+        KAuszDatum.Value = Today
+        BKosten.Value = Kredit.Value * Bearbeitungssatz.Value / 100
+        SOkosten.Value = 0
+        RVersicherung.Value = 0
+        For t = 1 To fgRKredit.Rows.Count - 1
+            For s = 1 To fgRKredit.Cols.Count - 1
+                fgRKredit(t, s) = ""
+            Next
+        Next
+        fgRKredit(1, 1) = CStr(DateAdd(DateInterval.Month, 1, Today))
+        fgRKredit(1, 2) = CStr(Rate.Value)
+        fgRKredit(1, 3) = "1 Monate"
+        fgRKredit(1, 4) = CStr(Laufmona.Value)
+        Nebenrechnen = True
+        Detailberechnung = True
+        Rechnen()
+        Detailberechnung = False
+    End Sub
 End Class

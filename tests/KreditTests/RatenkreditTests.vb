@@ -186,6 +186,32 @@ Public Class RatenkreditTests
               End Sub)
     End Sub
 
+    ' Detailberechnung shows the side calculation's credit as a plan: 24 rates of 100.000 * 1,092 / 24,
+    ' the 2 % Bearbeitungskosten in them, and the side calculation's effective rate.
+    <Fact>
+    Public Sub Detailberechnung_zeigt_die_Nebenrechnung_als_Tilgungsplan()
+        AufUI(Sub()
+                  Dim f = Neu()
+                  Feld(f, "TabRatenKredit").SelectedIndex = 1
+                  Feld(f, "ComboN").SelectedIndex = 3
+                  Feld(f, "Kredit").Value = 100000
+                  Feld(f, "Zins_2").Value = 0.3
+                  Feld(f, "Bearbeitungssatz").Value = 2
+                  Feld(f, "Laufmona").Value = 24
+                  Feld(f, "Berechnen").PerformClick()
+                  Dim effektiv As Double = Feld(f, "effzi")
+                  MitDialogen(Sub() Feld(f, "Button1").PerformClick(), AddressOf Antworten)
+                  Dim fg As C1FlexGrid = Feld(f, "fg")
+                  Dim kurz As C1FlexGrid = Feld(f, "fgErgebnisKurz")
+                  Assert.Equal(26, fg.Rows.Count)
+                  Assert.All(Spalte(fg, 5).Skip(1), Sub(r) Assert.Equal(4550.0, r))
+                  Assert.Equal(0.0, fg(25, 19))
+                  Assert.Equal(Format(effektiv / 100, "###,#0.00000 %"), kurz(25, 2))
+                  Assert.False(Feld(f, "Detailberechnung"))
+                  f.Close()
+              End Sub)
+    End Sub
+
     ' A caller hands over 24 rates of 4.500 €; modes 1 and 2 take its Berechnen choice (plan or short
     ' plan), mode 3 takes the plan and adds the present value at 5 % (AIBD, k/12 years).
     <Theory>
