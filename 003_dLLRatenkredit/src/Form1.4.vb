@@ -340,7 +340,7 @@ Partial Public Class Form1
         Me.EG.Focus()
         speichern()
     End Sub
-    Private Sub NeuToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NeuToolStripMenuItem.Click
+    Private Sub NeuToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NeuToolStripMenuItem.Click, ToolStripButtonNeu.Click
         neuStepA()
     End Sub
     Private Sub BeendenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BeendenToolStripMenuItem.Click

@@ -212,6 +212,19 @@ Public Class RatenkreditTests
               End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Neu_in_der_Werkzeugleiste_leert_die_Eingaben()
+        AufUI(Sub()
+                  Dim f = Neu()
+                  Feld(f, "RDarlehensbetrag").Value = 5000
+                  Feld(f, "Combo13").SelectedIndex = 1
+                  Feld(f, "ToolStripButtonNeu").PerformClick()
+                  Assert.Equal(0.0, CDbl(Feld(f, "RDarlehensbetrag").Value))
+                  Assert.Equal(0, Feld(f, "Combo13").SelectedIndex)
+                  f.Close()
+              End Sub)
+    End Sub
+
     ' A caller hands over 24 rates of 4.500 €; modes 1 and 2 take its Berechnen choice (plan or short
     ' plan), mode 3 takes the plan and adds the present value at 5 % (AIBD, k/12 years).
     <Theory>
