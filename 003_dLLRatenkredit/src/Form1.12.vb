@@ -72,7 +72,7 @@ Partial Public Class Form1
             ZinstagePANGV(If(t = 1, Kreditdatum, fgR(t - 1, 1)), fgR(t, 1), Tage)
             Monate(t) = Tage / 30
             Raten(t) = fgR(t, 4)
-            Nv(t) = Anteil(Unverzinst, t / n) - Anteil(Unverzinst, (t - 1) / n)
+            Nv(t) = Anteil(Unverzinst, t, t - 1, n)
         Next
 
         If Combo13.SelectedIndex = 0 Then
@@ -100,7 +100,7 @@ Partial Public Class Form1
             Next
             If Combo12.SelectedIndex = 1 Or Combo12.SelectedIndex = 2 Then
                 ' What the rounded rates leave open, discounted to the first rate.
-                Rest = Zinsstaffel(Zm, Monate, Raten, Nv, Zi)
+                Rest = Zinsstaffel(Zm, Monate, Raten, Nv, Zi, True)
                 For t = 2 To n
                     Rest = Rest / (1 + Zm * Monate(t))
                 Next
@@ -108,18 +108,20 @@ Partial Public Class Form1
                 runden(Raten(1), 2)
             End If
             ' The last rate pays off what is left to the cent.
-            Raten(n) += Zinsstaffel(Zm, Monate, Raten, Nv, Zi)
+            Raten(n) += Zinsstaffel(Zm, Monate, Raten, Nv, Zi, True)
             runden(Raten(n), 2)
         Else
-            ' The rates are given: Zm by bisection, in the annual range effzinsglobal searches.
+            ' The rates are given: Zm by bisection on the unrounded interest, in the annual range
+            ' effzinsglobal searches.
             unten = -0.99
             oben = 10
             For t = 1 To 200
                 Zm = (unten + oben) / 24
-                If Zinsstaffel(Zm, Monate, Raten, Nv, Zi) > 0 Then oben = Zm * 12 Else unten = Zm * 12
+                If Zinsstaffel(Zm, Monate, Raten, Nv, Zi, False) > 0 Then oben = Zm * 12 Else unten = Zm * 12
             Next
             ' The cents the rounding leaves go to the last interest.
-            Zi(n) -= Zinsstaffel(Zm, Monate, Raten, Nv, Zi)
+            Zi(n) -= Zinsstaffel(Zm, Monate, Raten, Nv, Zi, True)
+            runden(Zi(n), 2)
         End If
         Jahresvergleichszins = Zm * 12 * 100
         Gesamtbetrag = 0
@@ -128,6 +130,7 @@ Partial Public Class Form1
             Gesamtbetrag += Raten(t)
             geszinsen += Zi(t)
         Next
+        runden(geszinsen, 2)
 
         ' Interest table: 1 date, 2 fees, 4 payout or rate, 7 text, 20 interest, 21 balance.
         ' Sofort costs are fees at the payout, gleiche Raten fees in equal parts with the rates,
@@ -144,13 +147,13 @@ Partial Public Class Form1
         For t = 1 To n
             kum2 = kum + Zi(t)
             fgKZ(t + 1, 1) = fgR(t, 1)
-            fgKZ(t + 1, 2) = Anteil(Gleich, t / n) - Anteil(Gleich, (t - 1) / n)
+            fgKZ(t + 1, 2) = Anteil(Gleich, t, t - 1, n)
             fgKZ(t + 1, 4) = Raten(t)
             fgKZ(t + 1, 7) = "Rate"
             If geszinsen <> 0 Then
-                fgKZ(t + 1, 20) = -Zi(t) - (Anteil(Zinsvert, kum2 / geszinsen) - Anteil(Zinsvert, kum / geszinsen))
+                fgKZ(t + 1, 20) = -Zi(t) - Anteil(Zinsvert, kum2, kum, geszinsen)
             Else
-                fgKZ(t + 1, 20) = -(Anteil(Zinsvert, t / n) - Anteil(Zinsvert, (t - 1) / n))
+                fgKZ(t + 1, 20) = -Zi(t) - Anteil(Zinsvert, t, t - 1, n)
             End If
             Saldo = fgKZ(t, 21) + Raten(t) - fgKZ(t + 1, 2) + fgKZ(t + 1, 20)
             runden(Saldo, 2)
@@ -186,24 +189,29 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' The share of Betrag, rounded to the cent. Differences of running shares split an amount
-    ''' into parts that add up to it exactly.
+    ''' The part of Betrag that falls on the slice von to bis of Ganzes, to the cent: the running
+    ''' share at bis less the one at von, so the parts of consecutive slices add up to Betrag.
     ''' </summary>
-    Private Function Anteil(ByVal Betrag As Double, ByVal Quote As Double) As Double
-        Anteil = Betrag * Quote
+    Private Function Anteil(ByVal Betrag As Double, ByVal bis As Double, ByVal von As Double, ByVal Ganzes As Double) As Double
+        Dim vorher As Double = Betrag * von / Ganzes
+        Anteil = Betrag * bis / Ganzes
+        runden(Anteil, 2)
+        runden(vorher, 2)
+        Anteil -= vorher
         runden(Anteil, 2)
     End Function
 
     ''' <summary>
     ''' Pays off the Anfangsschuld with the rates net of their interest-free part Nv; Zi gets each
-    ''' period's interest. Returns the debt left after the last rate.
+    ''' period's interest, rounded to the cent with aufCent. Returns the debt left after the last
+    ''' rate.
     ''' </summary>
-    Private Function Zinsstaffel(ByVal Zm As Double, ByVal Monate() As Double, ByVal Raten() As Double, ByVal Nv() As Double, ByVal Zi() As Double) As Double
+    Private Function Zinsstaffel(ByVal Zm As Double, ByVal Monate() As Double, ByVal Raten() As Double, ByVal Nv() As Double, ByVal Zi() As Double, ByVal aufCent As Boolean) As Double
         Dim t As Integer
         Zinsstaffel = Anfangsschuld
         For t = 1 To UBound(Raten)
             Zi(t) = Zinsstaffel * Zm * Monate(t)
-            runden(Zi(t), 2)
+            If aufCent Then runden(Zi(t), 2)
             Zinsstaffel += Zi(t) - (Raten(t) - Nv(t))
         Next
     End Function
