@@ -40,6 +40,19 @@ Public Class RatenkreditTests
         Return f
     End Function
 
+    ''' <summary>
+    ''' Given rates: 24 monthly rates of rate € from 15.02.2027.
+    ''' </summary>
+    Private Shared Sub GegebeneRaten(ByVal f As Form, ByVal rate As Double)
+        Dim raten As C1FlexGrid = Feld(f, "fgRKredit")
+        Feld(f, "Combo13").SelectedIndex = 1
+        Feld(f, "KAuszDatum").Value = #1/15/2027#
+        raten(1, 1) = "15.02.2027"
+        raten(1, 2) = CStr(rate)
+        raten(1, 3) = "1 Monate"
+        raten(1, 4) = "24"
+    End Sub
+
     Private Shared Function Spalte(ByVal fg As C1FlexGrid, ByVal c As Integer) As Double()
         Return Enumerable.Range(1, fg.Rows.Count - 1).Select(Function(i) CDbl(If(fg(i, c), 0))).ToArray()
     End Function
@@ -69,15 +82,7 @@ Public Class RatenkreditTests
     <Fact>
     Public Sub Gegebene_Raten_ergeben_den_Zins_der_Annuität()
         AufUI(Sub()
-                  Dim f = Berechnet(Sub(x)
-                                        Feld(x, "Combo13").SelectedIndex = 1
-                                        Feld(x, "KAuszDatum").Value = #1/15/2027#
-                                        Dim raten As C1FlexGrid = Feld(x, "fgRKredit")
-                                        raten(1, 1) = "15.02.2027"
-                                        raten(1, 2) = CStr(Annuität)
-                                        raten(1, 3) = "1 Monate"
-                                        raten(1, 4) = "24"
-                                    End Sub)
+                  Dim f = Berechnet(Sub(x) GegebeneRaten(x, Annuität))
                   Dim fg As C1FlexGrid = Feld(f, "fg")
                   Dim kurz As C1FlexGrid = Feld(f, "fgErgebnisKurz")
                   Assert.Equal(3.6, CDbl(Feld(f, "Jahresvergleichszins")), 3)
@@ -85,6 +90,25 @@ Public Class RatenkreditTests
                   Assert.Equal(Annuität, fg(25, 5))
                   Assert.Equal(0.0, fg(25, 19))
                   Assert.Equal(#1/15/2029#, kurz(6, 5))
+                  f.Close()
+              End Sub)
+    End Sub
+
+    ' Rates that only repay the payout and 2.000 € Bearbeitungskosten bear no interest; the
+    ' Zins-Verteilung then spreads the costs in equal parts.
+    <Fact>
+    Public Sub Gegebene_Raten_ohne_Zins_verteilen_die_Kosten_gleich()
+        AufUI(Sub()
+                  Dim f = Berechnet(Sub(x)
+                                        GegebeneRaten(x, 4250)
+                                        Feld(x, "BKosten").Value = 2000
+                                    End Sub)
+                  Dim fg As C1FlexGrid = Feld(f, "fg")
+                  Dim kurz As C1FlexGrid = Feld(f, "fgErgebnisKurz")
+                  Assert.Equal(0.0, Feld(f, "geszinsen"))
+                  Assert.Equal("0,00000 %", kurz(24, 2))
+                  Assert.All(Spalte(fg, 15).Skip(1), Sub(z) Assert.InRange(z, 83.33, 83.34))
+                  Assert.Equal(0.0, fg(25, 19))
                   f.Close()
               End Sub)
     End Sub
