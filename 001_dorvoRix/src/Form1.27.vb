@@ -13,6 +13,7 @@ Partial Public Class Form1
             TTs.BackColor = Color.Empty          ' Liste aufräumen
             pdf_Tabelle = 1
             pdf_Überschrift()                   'Überschriftstext
+            Druckformatierung_pdf()             'Fußzeile
             Try
 
 #Region "Tableauart"
@@ -206,6 +207,7 @@ Partial Public Class Form1
             TTs.BackColor = Color.Empty          ' Liste aufräumen
             pdf_Tabelle = 2                      'Einstellung Ergebnis 
             pdf_Überschrift()                    'Überschriftstext
+            Druckformatierung_pdf()              'Fußzeile
             Try
                 'Erstellung des PDF Dokuments
                 fgErgebnisKurz.Select(0, 0, 0, 0)
