@@ -4,7 +4,7 @@ Imports System.Drawing.Printing
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub EXC()
+    Private Sub EXC() Handles TabelleToolStripMenuItem1.Click, ToolStripExcel.ButtonClick
         Try
             Dim DName As String
             DName = Dateiname
@@ -72,6 +72,95 @@ Partial Public Class Form1
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Excel export of the result, as 001 does it (ErgebnisToolStripMenuItem1_Click there).
+    ''' </summary>
+    Private Sub ErgebnisToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ErgebnisToolStripMenuItem1.Click
+        Try
+            Dim ÜbS As New ÜbSchrift
+            Fußzeile = ""
+            If Convert.ToString(fgVW(14, 1)) <> "" Then Fußzeile = "&L" & Dateiname
+            If Convert.ToString(fgVW(15, 1)) <> "" Then Fußzeile = Fußzeile + vbCr + fgVW(2, 1)
+            If Convert.ToString(fgVW(13, 1)) <> "" Then Fußzeile = Fußzeile + " - " + fgVW(11, 1)
+            If Convert.ToString(fgVW(16, 1)) <> "" Then Fußzeile = Fußzeile + vbCr + fgVW(16, 1)
+            Fußzeile = Fußzeile & vbCr & "&D&RSeite: &P/&N"
+            Kopfzeile = ""
+            Extra_Headline = ""
+            If fgVW(23, 1) = "1" Then
+                ÜbS.ShowDialog()
+                If ÜbS.Plus_Headline.Text <> "" Then Extra_Headline = ÜbS.Plus_Headline.Text
+                If Trim(Extra_Headline) <> "" Then Kopfzeile = "&L" & Extra_Headline
+            End If
+            Kopfzeile = "&L" & Kopfzeile & vbCr & "Ratenkredit"
+            ExcelExport1.Excel_Export(fgErgebnisKurz, Excel_Speicherort, False)
+        Catch ex As Exception
+            MsgBox("Fehler: " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' PDF export of the table of the last calculation (the grids of EXC), as 001's Export does it.
+    ''' Any other BerechnenAktion exports nothing.
+    ''' </summary>
+    Private Sub Export_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Export.ButtonClick, TabelleToolStripMenuItem.Click
+        Try
+            pdf_Tabelle = 1
+            Call pdf_Überschrift()
+            Call Druckformatierung_pdf()
+            Try
+                If BerechnenAktion = 1 Then
+                    PdfExport(fg, True, 1)
+                ElseIf BerechnenAktion = 3 Then
+                    PdfExport(fgRAP, True, 1)
+                ElseIf BerechnenAktion = 4 Then
+                    PdfExport(fgEfftableau, False, 0)
+                ElseIf BerechnenAktion = 5 Then
+                    PdfExport(fgBarwerttableau, False, 0)
+                ElseIf BerechnenAktion = 12 Then
+                    PdfExport(fgS, True, 1)
+                ElseIf BerechnenAktion = 10 Then
+                    PdfExport(fgD, True, 1)
+                End If
+            Catch
+                TTs.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.Text = fehlertext
+            End Try
+        Catch ex As Exception
+            MsgBox("Fehler: " & ex.Message)
+        End Try
+    End Sub
+
+    Private Sub ErgebnisToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ErgebnisToolStripMenuItem.Click
+        Try
+            pdf_Tabelle = 2
+            Call pdf_Überschrift()
+            Call Druckformatierung_pdf()
+            Try
+                PdfExport(fgErgebnisKurz, False, 0)
+            Catch
+                TTs.BackColor = Color.FromArgb(255, 160, 122)
+                TTs.Text = fehlertext
+            End Try
+        Catch ex As Exception
+            MsgBox("Fehler: " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Every 40th grid row starts a new PDF page (UserData "*"); the other rows lose their mark.
+    ''' </summary>
+    Private Sub PdfExport(ByVal Tabelle As C1FlexGrid, ByVal Querformat As Boolean, ByVal Titelzeilen As Integer)
+        Dim i As Integer
+        Tabelle.Select(0, 0, 0, 0)
+        Cursor = Cursors.WaitCursor
+        For i = Tabelle.Rows.Fixed To Tabelle.Rows.Count - 1
+            Tabelle.Rows(i).UserData = IIf(i Mod 40 = 0, "*", Nothing)
+        Next i
+        Dim pdf As New FlexPdfCreator(Tabelle, Kopfzeile, Fußzeile, Querformat)
+        pdf.Save(Titelzeilen)
+        Cursor = Cursors.Default
     End Sub
 
     Private Sub drucken()
