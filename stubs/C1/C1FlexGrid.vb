@@ -6,6 +6,8 @@ Imports System.ComponentModel
 Imports System.Globalization
 Imports System.IO
 Imports System.Text
+Imports NPOI.HSSF.UserModel
+Imports NPOI.SS.UserModel
 Imports GridRow = C1.Win.C1FlexGrid.Row
 
 Namespace C1.Win.C1FlexGrid
@@ -733,11 +735,26 @@ Namespace C1.Win.C1FlexGrid
             SaveGrid(fileName, format, flags, New UTF8Encoding(False))
         End Sub
 
-        ''' <summary>TextComma writes every cell's displayed text, comma-separated, one line per
-        ''' row; a text holding a comma, a quote or a line break is quoted.</summary>
+        ''' <summary>Writes every cell's displayed text. TextComma: comma-separated, one line per
+        ''' row; a text holding a comma, a quote or a line break is quoted. Excel: an .xls workbook
+        ''' (written by NPOI) whose first sheet holds the texts; the encoding is not used.</summary>
         Public Sub SaveGrid(fileName As String, format As FileFormatEnum, flags As FileFlags, encoding As Encoding)
             CheckFormat(format)
             EndEdit(True)
+            If format = FileFormatEnum.Excel Then
+                Dim book As New HSSFWorkbook()
+                Dim sheet As ISheet = book.CreateSheet("Sheet1")
+                For r As Integer = 0 To _rows.Count - 1
+                    Dim sheetRow As IRow = sheet.CreateRow(r)
+                    For c As Integer = 0 To _cols.Count - 1
+                        sheetRow.CreateCell(c).SetCellValue(DisplayText(r, c))
+                    Next
+                Next
+                Using stream As New FileStream(fileName, FileMode.Create, FileAccess.Write)
+                    book.Write(stream)
+                End Using
+                Return
+            End If
             Using writer As New StreamWriter(fileName, False, If(encoding, New UTF8Encoding(False)))
                 For r As Integer = 0 To _rows.Count - 1
                     Dim fields(_cols.Count - 1) As String
@@ -754,16 +771,21 @@ Namespace C1.Win.C1FlexGrid
             LoadGrid(fileName, format, flags, New UTF8Encoding(False))
         End Sub
 
-        ''' <summary>TextComma reads a file written by SaveGrid: the grid takes the file's numbers
-        ''' of rows and columns, cells get the texts (converted to their column's DataType when
-        ''' they can be), empty fields leave cells empty.</summary>
+        ''' <summary>Reads a file written by SaveGrid (Excel: the first sheet of an .xls or .xlsx
+        ''' workbook): the grid takes the file's numbers of rows and columns, cells get the values
+        ''' (converted to their column's DataType when they can be), empty fields leave cells
+        ''' empty.</summary>
         Public Sub LoadGrid(fileName As String, format As FileFormatEnum, flags As FileFlags, encoding As Encoding)
             CheckFormat(format)
+            Dim records As List(Of List(Of Object))
+            If format = FileFormatEnum.Excel Then
+                records = ReadWorkbook(fileName)
+            Else
+                records = ParseCsv(File.ReadAllText(fileName, If(encoding, New UTF8Encoding(False))))
+            End If
             CancelEdit()
-            Dim text As String = File.ReadAllText(fileName, If(encoding, New UTF8Encoding(False)))
-            Dim records As List(Of List(Of String)) = ParseCsv(text)
             Dim columns As Integer = 0
-            For Each record As List(Of String) In records
+            For Each record As List(Of Object) In records
                 columns = Math.Max(columns, record.Count)
             Next
             _rows.Count = 0
@@ -771,30 +793,70 @@ Namespace C1.Win.C1FlexGrid
             _rows.Count = records.Count
             For r As Integer = 0 To records.Count - 1
                 For c As Integer = 0 To records(r).Count - 1
-                    If records(r)(c) <> "" Then _rows.Items(r).Data(c) = ConvertForCell(r, c, records(r)(c))
+                    If Not IsEmpty(records(r)(c)) Then _rows.Items(r).Data(c) = ConvertForCell(r, c, records(r)(c))
                 Next
             Next
             Invalidate()
         End Sub
 
+        ''' <summary>Loads the first sheet of an Excel workbook, as LoadGrid with Excel does.</summary>
         Public Sub LoadExcel(fileName As String)
-            Throw New NotSupportedException("Loading .xls files into a grid is not supported yet: a later issue hands this to NPOI.")
+            LoadGrid(fileName, FileFormatEnum.Excel, FileFlags.AsDisplayed)
         End Sub
 
         Private Shared Sub CheckFormat(format As FileFormatEnum)
-            If format <> FileFormatEnum.TextComma Then
-                Throw New NotSupportedException("Grid files in " & format.ToString() & " format are not supported yet: a later issue hands this to NPOI.")
+            If format <> FileFormatEnum.TextComma AndAlso format <> FileFormatEnum.Excel Then
+                Throw New NotSupportedException("Grid files in " & format.ToString() & " format are not supported.")
             End If
         End Sub
+
+        ' The cells of the first sheet, row by row: texts, numbers (Double), dates, Booleans; a
+        ' formula gives its last result; blank and missing cells are Nothing.
+        Private Shared Function ReadWorkbook(fileName As String) As List(Of List(Of Object))
+            Dim book As IWorkbook
+            Using stream As New FileStream(fileName, FileMode.Open, FileAccess.Read)
+                book = WorkbookFactory.Create(stream)
+            End Using
+            Dim records As New List(Of List(Of Object))
+            Dim sheet As ISheet = book.GetSheetAt(0)
+            If sheet.PhysicalNumberOfRows = 0 Then Return records
+            For r As Integer = 0 To sheet.LastRowNum
+                Dim record As New List(Of Object)
+                Dim sheetRow As IRow = sheet.GetRow(r)
+                If sheetRow IsNot Nothing Then
+                    For c As Integer = 0 To sheetRow.LastCellNum - 1
+                        record.Add(CellValue(sheetRow.GetCell(c)))
+                    Next
+                End If
+                records.Add(record)
+            Next
+            Return records
+        End Function
+
+        Private Shared Function CellValue(cell As ICell) As Object
+            If cell Is Nothing Then Return Nothing
+            Dim type As CellType = cell.CellType
+            If type = CellType.Formula Then type = cell.CachedFormulaResultType
+            Select Case type
+                Case CellType.String
+                    Return cell.StringCellValue
+                Case CellType.Numeric
+                    If DateUtil.IsCellDateFormatted(cell) Then Return DateUtil.GetJavaDate(cell.NumericCellValue)
+                    Return cell.NumericCellValue
+                Case CellType.Boolean
+                    Return cell.BooleanCellValue
+            End Select
+            Return Nothing
+        End Function
 
         Private Shared Function QuoteField(text As String) As String
             If text.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) < 0 Then Return text
             Return """" & text.Replace("""", """""") & """"
         End Function
 
-        Private Shared Function ParseCsv(text As String) As List(Of List(Of String))
-            Dim records As New List(Of List(Of String))
-            Dim record As New List(Of String)
+        Private Shared Function ParseCsv(text As String) As List(Of List(Of Object))
+            Dim records As New List(Of List(Of Object))
+            Dim record As New List(Of Object)
             Dim field As New StringBuilder()
             Dim quoted As Boolean = False
             Dim i As Integer = 0
@@ -821,7 +883,7 @@ Namespace C1.Win.C1FlexGrid
                     record.Add(field.ToString())
                     field.Clear()
                     records.Add(record)
-                    record = New List(Of String)
+                    record = New List(Of Object)
                 Else
                     field.Append(ch)
                 End If

@@ -37,7 +37,8 @@ Namespace C1.Win.C1FlexGrid
         MoveAcross = 1
     End Enum
 
-    ''' <summary>File formats of SaveGrid and LoadGrid. Only TextComma works yet.</summary>
+    ''' <summary>File formats of SaveGrid and LoadGrid: TextComma (comma-separated text) and Excel
+    ''' (.xls); Binary is not supported.</summary>
     Public Enum FileFormatEnum
         TextComma = 0
         Excel = 1
