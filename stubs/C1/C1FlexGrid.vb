@@ -1193,6 +1193,10 @@ Namespace C1.Win.C1FlexGrid
                 Using pen As New Pen(SystemColors.Highlight, 2)
                     g.DrawRectangle(pen, rect.X + 1, rect.Y + 1, rect.Width - 3, rect.Height - 3)
                 End Using
+                ' A list column shows its drop-down button in the cursor cell.
+                If _cols.Items(col).ComboList <> "" AndAlso CanEdit(row, col) AndAlso rect.Width > 20 Then
+                    ControlPaint.DrawComboButton(g, New Rectangle(rect.Right - 18, rect.Y + 2, 16, Math.Max(1, rect.Height - 5)), ButtonState.Flat)
+                End If
             End If
         End Sub
 
@@ -1287,7 +1291,7 @@ Namespace C1.Win.C1FlexGrid
         Protected Overrides Function IsInputKey(keyData As Keys) As Boolean
             Select Case keyData And Keys.KeyCode
                 Case Keys.Left, Keys.Right, Keys.Up, Keys.Down, Keys.Home, Keys.End, Keys.PageUp, Keys.PageDown,
-                     Keys.Enter, Keys.Escape, Keys.F2, Keys.Delete
+                     Keys.Enter, Keys.Escape, Keys.F2, Keys.F4, Keys.Delete
                     Return True
                 Case Keys.Tab
                     Return _editing OrElse _keyActionTab = KeyActionEnum.MoveAcross
@@ -1333,7 +1337,7 @@ Namespace C1.Win.C1FlexGrid
                 Case Keys.Up
                     MoveBy(-1, 0)
                 Case Keys.Down
-                    MoveBy(1, 0)
+                    If e.Alt Then OpenChoices() Else MoveBy(1, 0)
                 Case Keys.Left
                     MoveBy(0, -1)
                 Case Keys.Right
@@ -1352,6 +1356,8 @@ Namespace C1.Win.C1FlexGrid
                     If _keyActionTab = KeyActionEnum.MoveAcross Then MoveAcross(e.Shift)
                 Case Keys.F2
                     If CanEdit(_row, _col) AndAlso Not IsChoiceCell(_row, _col) Then BeginEdit(DisplayText(_row, _col))
+                Case Keys.F4
+                    OpenChoices()
                 Case Else
                     Return
             End Select
@@ -1427,6 +1433,11 @@ Namespace C1.Win.C1FlexGrid
                     Return
                 End If
             Next
+        End Sub
+
+        ' F4 or Alt+Down in a ComboList column opens its list, as a click on the cursor cell does.
+        Private Sub OpenChoices()
+            If CanEdit(_row, _col) AndAlso _cols.Items(_col).ComboList <> "" Then ShowChoices(CellRectangle(_row, _col))
         End Sub
 
         ' A click on the cursor cell of a ComboList column lists the choices below the cell.
