@@ -62,7 +62,7 @@ Public Module Module1
             If CStr(fgVW(21, 1)) = "" Then fgVW(21, 1) = 10
             If CStr(fgVW(22, 1)) = "" Then fgVW(22, 1) = 0
             If CStr(fgVW(24, 1)) = "" Then fgVW(24, 1) = "0"
-            fgVW.LoadGrid(dateiVerwaltung, C1.Win.C1FlexGrid.FileFormatEnum.Binary, C1.Win.C1FlexGrid.FileFlags.AsDisplayed)
+            fgVW.LoadGrid(dateiVerwaltung, C1.Win.C1FlexGrid.FileFormatEnum.Excel, C1.Win.C1FlexGrid.FileFlags.AsDisplayed)
             ' Empty maps to -1, and 0, 1 and 2 map to themselves. Any other number leaves Situ1
             ' unchanged; a non-numeric text throws and ends up in the Catch block.
             If CStr(fgVW(12, 1)) = "" Then
