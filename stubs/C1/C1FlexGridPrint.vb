@@ -37,7 +37,14 @@ Namespace C1.Win.C1FlexGrid
 
         Public ReadOnly Property PrintPreviewDialog As PrintPreviewDialog
             Get
-                If _previewDialog Is Nothing Then _previewDialog = New PrintPreviewDialog()
+                If _previewDialog Is Nothing Then
+                    _previewDialog = New PrintPreviewDialog()
+                    ' Mono's preview toolbar (a ToolBar) does not print when its print button is
+                    ' clicked, so the grid prints then.
+                    For Each bar As ToolBar In _previewDialog.Controls.OfType(Of ToolBar)()
+                        AddHandler bar.ButtonClick, AddressOf PreviewButtonClick
+                    Next
+                End If
                 Return _previewDialog
             End Get
         End Property
@@ -56,18 +63,44 @@ Namespace C1.Win.C1FlexGrid
             _header = If(header, "")
             _footer = If(footer, "")
             If Not String.IsNullOrEmpty(docName) Then _document.DocumentName = docName
-            If (flags And PrintGridFlags.ShowPreviewDialog) <> 0 Then
-                PrintPreviewDialog.Document = _document
-                PrintPreviewDialog.ShowDialog()
-            ElseIf (flags And PrintGridFlags.ShowPrintDialog) <> 0 Then
-                Using dialog As New PrintDialog()
-                    dialog.Document = _document
-                    dialog.UseEXDialog = True
-                    If dialog.ShowDialog() = DialogResult.OK Then _document.Print()
-                End Using
-            Else
-                _document.Print()
+            ' Mono turns landscape pages wrongly: the preview's pages stay upright, and CUPS turns
+            ' every printed page after the first once more. Until the grid is printed, the
+            ' document holds the paper turned round instead of Landscape.
+            Dim settings As PageSettings = _document.DefaultPageSettings
+            Dim paper As PaperSize = settings.PaperSize
+            Dim landscape As Boolean = settings.Landscape
+            If landscape Then
+                settings.PaperSize = New PaperSize(paper.PaperName, paper.Height, paper.Width)
+                settings.Landscape = False
             End If
+            Try
+                If (flags And PrintGridFlags.ShowPreviewDialog) <> 0 Then
+                    ' The preview leaves its own PrintController on the document; later prints
+                    ' must go to the printer again.
+                    Dim controller As PrintController = _document.PrintController
+                    PrintPreviewDialog.Document = _document
+                    PrintPreviewDialog.ShowDialog()
+                    _document.PrintController = controller
+                ElseIf (flags And PrintGridFlags.ShowPrintDialog) <> 0 Then
+                    Using dialog As New PrintDialog()
+                        dialog.Document = _document
+                        dialog.UseEXDialog = True
+                        If dialog.ShowDialog() = DialogResult.OK Then _document.Print()
+                    End Using
+                Else
+                    _document.Print()
+                End If
+            Finally
+                settings.PaperSize = paper
+                settings.Landscape = landscape
+            End Try
+        End Sub
+
+        ' The first button of the preview's toolbar prints the document on the default printer.
+        Private Sub PreviewButtonClick(sender As Object, e As ToolBarButtonClickEventArgs)
+            If e.Button IsNot CType(sender, ToolBar).Buttons(0) Then Return
+            _document.PrintController = New StandardPrintController()
+            _document.Print()
         End Sub
 
         Private Sub BeginPrint(sender As Object, e As PrintEventArgs)
@@ -89,8 +122,29 @@ Namespace C1.Win.C1FlexGrid
         End Sub
 
         Private Sub PrintPage(sender As Object, e As PrintPageEventArgs)
-            Dim g As Graphics = e.Graphics
-            Dim bounds As Rectangle = e.MarginBounds
+            If _document.PrintController.IsPreview Then
+                DrawPage(e.Graphics, e.MarginBounds)
+            Else
+                ' libgdiplus puts text in the wrong place on a printer's page: the page is drawn
+                ' on a bitmap of 200 dots per inch, and the bitmap is printed.
+                Dim size As Size = e.PageBounds.Size
+                Using page As New Bitmap(size.Width * 2, size.Height * 2)
+                    page.SetResolution(100, 100)
+                    Using g As Graphics = Graphics.FromImage(page)
+                        g.Clear(Color.White)
+                        g.ScaleTransform(2, 2)
+                        DrawPage(g, e.MarginBounds)
+                    End Using
+                    e.Graphics.DrawImage(page, New Rectangle(Point.Empty, size))
+                End Using
+            End If
+            _pageIndex += 1
+            e.HasMorePages = _pageIndex < _pages.Count
+        End Sub
+
+        ' One page: the header lines at the top of bounds, the footer lines at its bottom and the
+        ' page's rows (after the fixed rows) between them.
+        Private Sub DrawPage(g As Graphics, bounds As Rectangle)
             Dim headerLines As String() = SplitLines(_header)
             Dim footerLines As String() = SplitLines(_footer)
             Dim headerLineHeight As Single = _titleFont.GetHeight(g)
@@ -134,9 +188,6 @@ Namespace C1.Win.C1FlexGrid
                 _grid.DrawRow(g, band, columns, _cellFont, True)
             Next
             g.Restore(state)
-
-            _pageIndex += 1
-            e.HasMorePages = _pageIndex < _pages.Count
         End Sub
 
         ' The visible (non-zero) rows or columns first to count - 1, laid end to end from 0.
