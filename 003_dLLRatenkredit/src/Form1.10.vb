@@ -290,11 +290,28 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
+    ''' The toolbar button and Tabelle preview the table (Druckart 2), Ergebnis the result (4); the
+    ''' preview prints from its own toolbar.
+    ''' </summary>
+    Private Sub p_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles p.ButtonClick
+        Druckart = 2
+        drucken()
+    End Sub
+    Private Sub TabelleToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabelleToolStripMenuItem2.Click
+        Druckart = 2
+        drucken()
+    End Sub
+    Private Sub ErgebnisToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ErgebnisToolStripMenuItem2.Click
+        Druckart = 4
+        drucken()
+    End Sub
+
+    ''' <summary>
     ''' Enables the credit-insurance inputs to match the chosen option. RadioButton14 turns all of
     ''' them off, 15 allows only the monthly premium, and 16 allows the total sum together with
     ''' Combo11. With no button checked nothing changes.
     ''' </summary>
-    Private Sub rbRK()
+    Private Sub rbRK() Handles RadioButton14.CheckedChanged, RadioButton15.CheckedChanged, RadioButton16.CheckedChanged
         Try
             If RadioButton14.Checked Then
                 RSVMonatsrate.Enabled = False
@@ -315,10 +332,10 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' This has no Handles clause, so it runs only if attached with AddHandler. Index 0 turns rate
-    ''' rounding off, 1 and 2 round the later instalments, and 3 and 4 round the first instalments.
+    ''' Index 0 turns rate rounding off, 1 and 2 round the later instalments, and 3 and 4 round the
+    ''' first instalments.
     ''' </summary>
-    Private Sub Combo12_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Combo12_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo12.SelectedIndexChanged
         Try
             Select Case Combo12.SelectedIndex
                 Case 0

@@ -261,7 +261,7 @@ Partial Public Class Form1
             inhalt = inhalt & e
         End If
     End Sub
-    Sub fgRKredit_Keydown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Sub fgRKredit_Keydown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles fgRKredit.KeyDown
         ' Delete empties columns 1 to 5 of the current row only. The "white" style, however,
         ' covers every row from the current one to the last.
         If e.KeyCode = Keys.Delete Then
@@ -274,7 +274,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Sub fgRKredit_KeyPressEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)
+    Sub fgRKredit_KeyPressEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs) Handles fgRKredit.KeyPressEdit
         Try
 
 

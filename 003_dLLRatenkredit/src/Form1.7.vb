@@ -8,7 +8,7 @@ Partial Public Class Form1
     '=================================================================================================================================
     '=================================================================================================================================
 
-    Sub fgRKreditcellleave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Sub fgRKreditcellleave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fgRKredit.LeaveCell
 
 
         '=====================================================================================================================
@@ -53,7 +53,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub fgRKredit_cellchanged(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs)
+    Private Sub fgRKredit_cellchanged(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgRKredit.CellChanged
 
         ' Prüfung des Datumdformates
 
@@ -97,14 +97,14 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub fgRKredit_lostfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub fgRKredit_lostfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgRKredit.LostFocus
         ' KeyPreview is off only while the grid has focus, so form-level key handling does not see
         ' keys typed into grid cells.
         Me.KeyPreview = True
         inhalt = ""
     End Sub
 
-    Private Sub fgRKredit_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub fgRKredit_gotfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fgRKredit.GotFocus
         Me.KeyPreview = False
 
     End Sub
@@ -183,13 +183,13 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub checkbox_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub checkbox_gotfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Check3.GotFocus
         tc = CType(sender, CheckBox)
         checkindexalt = tc.Checked
 
     End Sub
 
-    Private Sub checkbox_leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub checkbox_leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Check3.Leave
         tc = CType(sender, CheckBox)
         If tc.Checked <> checkindexalt Then
             datenänderung = True
