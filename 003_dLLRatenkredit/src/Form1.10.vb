@@ -293,11 +293,7 @@ Partial Public Class Form1
     ''' The toolbar button and Tabelle preview the table (Druckart 2), Ergebnis the result (4); the
     ''' preview prints from its own toolbar.
     ''' </summary>
-    Private Sub p_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles p.ButtonClick
-        Druckart = 2
-        drucken()
-    End Sub
-    Private Sub TabelleToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabelleToolStripMenuItem2.Click
+    Private Sub p_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles p.ButtonClick, TabelleToolStripMenuItem2.Click
         Druckart = 2
         drucken()
     End Sub
