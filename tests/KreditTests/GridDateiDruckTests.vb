@@ -20,6 +20,14 @@ Public Class GridDateiDruckTests
         Next
     End Sub
 
+    ' A new form, shown and loaded.
+    Private Shared Function Gezeigt(Of T As {Form, New})() As T
+        Dim f As New T
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
     ' Clicks a menu item; the file dialog it opens gets the file name and is accepted (Save/Open).
     Private Shared Sub MitDatei(ByVal f As Form, ByVal menü As String, ByVal dialog As String, ByVal datei As String)
         Feld(f, dialog).FileName = datei
@@ -40,9 +48,7 @@ Public Class GridDateiDruckTests
         Dim datei = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".PKR")
         Dim vorher, nachher As New List(Of String)
         AufUI(Sub()
-                  Dim f As New dorvoRix.Form1
-                  f.Show()
-                  Application.DoEvents()
+                  Dim f = Gezeigt(Of dorvoRix.Form1)()
                   Dim stilg As C1FlexGrid = Feld(f, "fgstilg")
                   Dim zins As C1FlexGrid = Feld(f, "fgzins")
                   Tippe(stilg, 1, 1, "010124", "1234,5")
@@ -55,9 +61,7 @@ Public Class GridDateiDruckTests
                   MitDatei(f, "SpeichernUnterToolStripMenuItem1", "SaveFileDialog1", datei)
                   Schließe(f)
 
-                  Dim g As New dorvoRix.Form1
-                  g.Show()
-                  Application.DoEvents()
+                  Dim g = Gezeigt(Of dorvoRix.Form1)()
                   MitDatei(g, "ÖffnenToolStripMenuItem", "OpenFileDialog1", datei)
                   Assert.Equal(datei, Feld(g, "TTs").Text)
                   nachher.AddRange(Texte(Feld(g, "fgstilg"), 1, 2).Concat(Texte(Feld(g, "fgzins"), 1, 2)))
@@ -73,9 +77,7 @@ Public Class GridDateiDruckTests
         Dim datei = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".RAK")
         Dim vorher, nachher As New List(Of String)
         AufUI(Sub()
-                  Dim f As New dLL_Ratenkredit.Form1
-                  f.Show()
-                  Application.DoEvents()
+                  Dim f = Gezeigt(Of dLL_Ratenkredit.Form1)()
                   Feld(f, "Combo13").SelectedIndex = 1
                   Dim raten As C1FlexGrid = Feld(f, "fgRKredit")
                   ' Date, rate, interval (a typed character picks it from the list) and count; the
@@ -89,9 +91,7 @@ Public Class GridDateiDruckTests
                   MitDatei(f, "SpeichernUnterToolStripMenuItem1", "SaveFileDialog1", datei)
                   Schließe(f)
 
-                  Dim g As New dLL_Ratenkredit.Form1
-                  g.Show()
-                  Application.DoEvents()
+                  Dim g = Gezeigt(Of dLL_Ratenkredit.Form1)()
                   MitDatei(g, "ÖffnenToolStripMenuItem", "OpenFileDialog1", datei)
                   nachher.AddRange(Texte(Feld(g, "fgRKredit"), 1, 5).Concat(Texte(Feld(g, "fgRKredit"), 2, 1)))
                   g.Close()
@@ -114,9 +114,7 @@ Public Class GridDateiDruckTests
         Dim geladen As String() = Nothing
         Try
             AufUI(Sub()
-                      Dim f As New dorvoRix.Form1
-                      f.Show()
-                      Application.DoEvents()
+                      Dim f = Gezeigt(Of dorvoRix.Form1)()
                       dorvoRix.Module1.fgVW(2, 1) = "Meine Bank"
                       Feld(f, "EasyStandardToolStripMenuItem").PerformClick()
                       dorvoRix.Module1.fgVW(2, 1) = ""
@@ -162,8 +160,7 @@ Public Class GridDateiDruckTests
         Try
             dorvoRix.Module1.appdatapath = ordner
             AufUI(Sub()
-                      Dim f As New dorvoRix.Form1
-                      f.Show()
+                      Dim f = Gezeigt(Of dorvoRix.Form1)()
                       Feld(f, "Ablösetermin").Value = New Date(2020, 6, 15)
                       Rufe(f, "PEX_übernehmen")
                       Dim wzins As C1FlexGrid = Feld(f, "fgWZins")
@@ -185,9 +182,7 @@ Public Class GridDateiDruckTests
     Public Sub Vorschau_des_Tilgungsplans_zeigt_alle_Seiten_mit_Kopf_und_Fuß()
         Dim seiten As New List(Of String)
         AufUI(Sub()
-                  Dim f As New dorvoRix.Form1
-                  f.Show()
-                  Application.DoEvents()
+                  Dim f = Gezeigt(Of dorvoRix.Form1)()
                   Feld(f, "Tzins").Value = 10
                   MitDialogen(Sub() Feld(f, "Berechnen").PerformClick(),
                               Sub(d)
