@@ -825,7 +825,7 @@ Namespace C1.Win.C1FlexGrid
                 Dim sheetRow As IRow = sheet.GetRow(r)
                 If sheetRow IsNot Nothing Then
                     For c As Integer = 0 To sheetRow.LastCellNum - 1
-                        record.Add(CellValue(sheetRow.GetCell(c)))
+                        record.Add(SheetCellValue(sheetRow.GetCell(c)))
                     Next
                 End If
                 records.Add(record)
@@ -833,7 +833,7 @@ Namespace C1.Win.C1FlexGrid
             Return records
         End Function
 
-        Private Shared Function CellValue(cell As ICell) As Object
+        Private Shared Function SheetCellValue(cell As ICell) As Object
             If cell Is Nothing Then Return Nothing
             Dim type As CellType = cell.CellType
             If type = CellType.Formula Then type = cell.CachedFormulaResultType
