@@ -201,9 +201,6 @@ Public Class ExportTests
                   Dim start As New Kredit_Gesamt.Form1
                   start.Show()
                   Application.DoEvents()
-                  ' The test host runs the launcher from a shadow copy of the build folder, which
-                  ' lacks KreditrechnerB.exe: the folder it finds is set back to the build folder.
-                  start.GetType().Assembly.GetType("Kredit_Gesamt.Pfade").GetField("aPath").SetValue(Nothing, AppDomain.CurrentDomain.BaseDirectory)
                   Element(Of Button)(start, "Button2").PerformClick()
                   start.Close()
               End Sub)
