@@ -63,19 +63,7 @@ Public Class EffektivzinsTests
     Public Sub Berechnen_zeigt_den_Effektivzins_in_der_Kurzübersicht()
         Dim effektiv As String = Nothing
         AufUI(Sub()
-                  Dim f As New dorvoRix.Form1
-                  f.Show()
-                  Application.DoEvents()
-                  MitDialogen(Sub() Feld(f, "Berechnen").PerformClick(),
-                              Sub(d)
-                                  If TypeOf d Is dorvoRix.BerechnenButton Then
-                                      Feld(d, "Combo1").SelectedIndex = 0
-                                      Feld(d, "rb4").Checked = True
-                                      Feld(d, "OK_Button").PerformClick()
-                                  Else
-                                      d.Controls.OfType(Of Button)().First().PerformClick()
-                                  End If
-                              End Sub)
+                  Dim f = Berechnet("rb4")
                   Dim kurz As C1FlexGrid = Feld(f, "fgErgebnisKurz")
                   effektiv = kurz(9, 1) & " " & kurz(9, 2)
                   f.Close()

@@ -15,25 +15,6 @@ Public Class ExportTests
         dateiVerwaltung = IO.Path.Combine(Ordner, "VerwDBC")
     End Sub
 
-    ' The single-loan calculator with a computed loan: the Testversion's message, then the
-    ' Berechnen dialog with view Kurz and the chosen calculation.
-    Private Shared Function Berechnet(ByVal rechnung As String) As dorvoRix.Form1
-        Dim f As New dorvoRix.Form1
-        f.Show()
-        Application.DoEvents()
-        MitDialogen(Sub() Feld(f, "Berechnen").PerformClick(),
-                    Sub(d)
-                        If TypeOf d Is dorvoRix.BerechnenButton Then
-                            Feld(d, "Combo1").SelectedIndex = 0
-                            Feld(d, rechnung).Checked = True
-                            Feld(d, "OK_Button").PerformClick()
-                        Else
-                            d.Controls.OfType(Of Button)().First().PerformClick()
-                        End If
-                    End Sub)
-        Return f
-    End Function
-
     ' Answers the save dialog as a user does: the file name typed in, then Save.
     Private Shared Sub Speichern(ByVal d As Form, ByVal datei As String)
         Dim alle = Steuerelemente(d)

@@ -57,6 +57,25 @@ Public Module Oberfläche
         End Try
     End Sub
 
+    ' The single-loan calculator with a computed loan: the Testversion's message, then the
+    ' Berechnen dialog with view Kurz and the chosen calculation.
+    Public Function Berechnet(ByVal rechnung As String) As dorvoRix.Form1
+        Dim f As New dorvoRix.Form1
+        f.Show()
+        Application.DoEvents()
+        MitDialogen(Sub() Feld(f, "Berechnen").PerformClick(),
+                    Sub(d)
+                        If TypeOf d Is dorvoRix.BerechnenButton Then
+                            Feld(d, "Combo1").SelectedIndex = 0
+                            Feld(d, rechnung).Checked = True
+                            Feld(d, "OK_Button").PerformClick()
+                        Else
+                            d.Controls.OfType(Of Button)().First().PerformClick()
+                        End If
+                    End Sub)
+        Return f
+    End Function
+
     ' The text of a message box: Mono's message box draws it and keeps it in msgbox_text.
     Public Function Meldungstext(ByVal f As Form) As String
         Return Convert.ToString(Feld(f, "msgbox_text"))
