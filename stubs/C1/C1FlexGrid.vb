@@ -999,54 +999,37 @@ Namespace C1.Win.C1FlexGrid
         ' Scrolls so that the cell is shown whole (as far as the view allows).
         Private Sub ScrollIntoView(row As Integer, col As Integer)
             EnsureLayout()
-            Dim fr As Integer = FixedRows()
-            Dim fc As Integer = FixedCols()
-            Dim moved As Boolean = False
-            If row >= fr AndAlso row < _rows.Count Then
-                If row < _topRow Then
-                    _topRow = row
-                    moved = True
-                Else
-                    Dim fixedH As Integer = 0
-                    For r As Integer = 0 To fr - 1
-                        fixedH += RowHeight(r)
-                    Next
-                    Dim bottom As Integer = fixedH
-                    For r As Integer = _topRow To row
-                        bottom += RowHeight(r)
-                    Next
-                    Do While bottom > _viewHeight AndAlso _topRow < row
-                        bottom -= RowHeight(_topRow)
-                        _topRow += 1
-                        moved = True
-                    Loop
-                End If
-            End If
-            If col >= fc AndAlso col < _cols.Count Then
-                If col < _leftCol Then
-                    _leftCol = col
-                    moved = True
-                Else
-                    Dim fixedW As Integer = 0
-                    For c As Integer = 0 To fc - 1
-                        fixedW += ColWidth(c)
-                    Next
-                    Dim right As Integer = fixedW
-                    For c As Integer = _leftCol To col
-                        right += ColWidth(c)
-                    Next
-                    Do While right > _viewWidth AndAlso _leftCol < col
-                        right -= ColWidth(_leftCol)
-                        _leftCol += 1
-                        moved = True
-                    Loop
-                End If
-            End If
+            Dim moved As Boolean = ScrollAxis(row, FixedRows(), _rows.Count, _topRow, _viewHeight, AddressOf RowHeight)
+            moved = ScrollAxis(col, FixedCols(), _cols.Count, _leftCol, _viewWidth, AddressOf ColWidth) Or moved
             If moved Then
                 _layoutDirty = True
                 EnsureLayout()
             End If
         End Sub
+
+        ' One axis of ScrollIntoView: moves the first scrolled row or column (first) until index
+        ' fits into the view behind the fixed ones; True when it moved.
+        Private Shared Function ScrollAxis(index As Integer, fixedCount As Integer, count As Integer, ByRef first As Integer, view As Integer, size As Func(Of Integer, Integer)) As Boolean
+            If index < fixedCount OrElse index >= count Then Return False
+            If index < first Then
+                first = index
+                Return True
+            End If
+            Dim ende As Integer = 0
+            For i As Integer = 0 To fixedCount - 1
+                ende += size(i)
+            Next
+            For i As Integer = first To index
+                ende += size(i)
+            Next
+            Dim moved As Boolean = False
+            Do While ende > view AndAlso first < index
+                ende -= size(first)
+                first += 1
+                moved = True
+            Loop
+            Return moved
+        End Function
 
         Private Sub ScrollRows(steps As Integer)
             EnsureLayout()
