@@ -19,7 +19,7 @@ Namespace Global.dLL_Barwertberechnung
         Public Sub effzinsglobal(ByVal fgZ As C1FlexGrid, ByVal Methode As Byte, ByVal fgTab As C1FlexGrid, ByRef effzins As Double)
             Dim Datum As New List(Of Date), Betrag As New List(Of Double)
             Dim unten, oben, mitte As Double
-            Dim i As Integer
+            Dim i, VorzeichenUnten As Integer
 
             Zahlungen(fgZ, 1, 0, Datum, Betrag)
             effzins = 0
@@ -27,10 +27,11 @@ Namespace Global.dLL_Barwertberechnung
             ' The sum of the discounted payments falls as the rate rises; bisection finds its zero.
             unten = -0.99
             oben = 10
-            If Math.Sign(Summe(Methode, unten, Datum, Betrag)) = Math.Sign(Summe(Methode, oben, Datum, Betrag)) Then Exit Sub
+            VorzeichenUnten = Math.Sign(Summe(Methode, unten, Datum, Betrag))
+            If VorzeichenUnten = Math.Sign(Summe(Methode, oben, Datum, Betrag)) Then Exit Sub
             For i = 1 To 200
                 mitte = (unten + oben) / 2
-                If Math.Sign(Summe(Methode, mitte, Datum, Betrag)) = Math.Sign(Summe(Methode, unten, Datum, Betrag)) Then
+                If Math.Sign(Summe(Methode, mitte, Datum, Betrag)) = VorzeichenUnten Then
                     unten = mitte
                 Else
                     oben = mitte
