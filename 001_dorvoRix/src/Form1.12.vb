@@ -237,7 +237,7 @@ Partial Public Class Form1
             fgV(j + 7, 2) = "Summe Kosten"
             fgV(j + 7, 4) = abzinsraten + Risikoersparnis + BebGeb.Value
             fgV(j + 8, 2) = "= Kreditablösungsbetrag"
-            Ablösungsbetrag = reschuld + (abzinsraten + Risikoersparnis + BebGeb.Value)
+            Ablösungsbetrag = reschuld + (abzinsraten + Risikoersparnis + BebGeb.Value) - Disagioerstattung
             fgV(j + 8, 4) = Ablösungsbetrag
 
 

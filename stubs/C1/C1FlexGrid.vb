@@ -228,17 +228,21 @@ Namespace C1.Win.C1FlexGrid
             Invalidate()
         End Sub
 
+        ' A value that can't be converted to the column's DataType leaves the cell empty ("" in a
+        ' Boolean column reads as False); a text column takes other values as their type's converter
+        ' writes them (a date without a time as a short date).
         Private Shared Function ConvertTo(value As Object, type As Type) As Object
             If type Is Nothing OrElse value Is Nothing OrElse TypeOf value Is DBNull Then Return value
             If type.IsInstanceOfType(value) Then Return value
             Dim culture As CultureInfo = CultureInfo.CurrentCulture
+            If type Is GetType(String) Then Return TypeDescriptor.GetConverter(value).ConvertToString(Nothing, culture, value)
             If TypeOf value Is String Then
                 Dim text As String = CStr(value).Trim()
-                If text = "" Then Return value
+                If text = "" Then Return Nothing
                 If type Is GetType(Date) Then
                     Dim d As Date
                     If Date.TryParse(text, culture, DateTimeStyles.None, d) Then Return d
-                    Return value
+                    Return Nothing
                 End If
                 If IsNumberType(type) Then
                     Dim x As Double
@@ -246,21 +250,21 @@ Namespace C1.Win.C1FlexGrid
                         Try
                             Return Convert.ChangeType(x, type, culture)
                         Catch ex As OverflowException
-                            Return value
+                            Return Nothing
                         End Try
                     End If
-                    Return value
+                    Return Nothing
                 End If
                 If type Is GetType(Boolean) Then
                     Dim b As Boolean
                     If Boolean.TryParse(text, b) Then Return b
-                    Return value
+                    Return Nothing
                 End If
             End If
             Try
                 Return Convert.ChangeType(value, type, culture)
             Catch ex As Exception
-                Return value
+                Return Nothing
             End Try
         End Function
 

@@ -57,12 +57,13 @@ Public Module Oberfläche
         End Try
     End Sub
 
-    ' The single-loan calculator with a computed loan: the Testversion's message, then the
-    ' Berechnen dialog with view Kurz and the chosen calculation.
-    Public Function Berechnet(ByVal rechnung As String) As dorvoRix.Form1
+    ' The single-loan calculator with a computed loan: the inputs, the Testversion's message,
+    ' then the Berechnen dialog with view Kurz and the chosen calculation.
+    Public Function Berechnet(ByVal rechnung As String, Optional ByVal eingaben As Action(Of dorvoRix.Form1) = Nothing) As dorvoRix.Form1
         Dim f As New dorvoRix.Form1
         f.Show()
         Application.DoEvents()
+        If eingaben IsNot Nothing Then eingaben(f)
         MitDialogen(Sub() Feld(f, "Berechnen").PerformClick(),
                     Sub(d)
                         If TypeOf d Is dorvoRix.BerechnenButton Then
