@@ -57,7 +57,9 @@ Public Class GridDateiDruckTests
                   Assert.Same(stilg.Styles("red"), stilg.GetCellRange(2, 1, 2, 1).Style)
                   Assert.Equal("Das eingegebene Datum war fehlerhaft", Feld(f, "TTs").Text)
                   Tippe(zins, 1, 1, "1.2.24", "3,25")
+                  Feld(f, "Bezeichnung").Text = "Haus Müllerstraße €"
                   vorher.AddRange(Texte(stilg, 1, 2).Concat(Texte(zins, 1, 2)))
+                  vorher.Add(Feld(f, "Bezeichnung").Text)
                   MitDatei(f, "SpeichernUnterToolStripMenuItem1", "SaveFileDialog1", datei)
                   Schließe(f)
 
@@ -65,10 +67,11 @@ Public Class GridDateiDruckTests
                   MitDatei(g, "ÖffnenToolStripMenuItem", "OpenFileDialog1", datei)
                   Assert.Equal(datei, Feld(g, "TTs").Text)
                   nachher.AddRange(Texte(Feld(g, "fgstilg"), 1, 2).Concat(Texte(Feld(g, "fgzins"), 1, 2)))
+                  nachher.Add(Feld(g, "Bezeichnung").Text)
                   g.Close()
               End Sub)
         IO.File.Delete(datei)
-        Assert.Equal({"01.01.2024", "1234,5", "01.02.2024", "3,25"}, vorher)
+        Assert.Equal({"01.01.2024", "1234,5", "01.02.2024", "3,25", "Haus Müllerstraße €"}, vorher)
         Assert.Equal(vorher, nachher)
     End Sub
 
@@ -87,17 +90,20 @@ Public Class GridDateiDruckTests
                   Tippe(raten, 3, 1, "320124")
                   Assert.Equal("", CStr(raten(3, 1)))
                   Assert.Same(raten.Styles("red"), raten.GetCellRange(3, 1, 3, 1).Style)
+                  Feld(f, "RKreditbezeichnung").Text = "Haus Müllerstraße €"
                   vorher.AddRange(Texte(raten, 1, 5).Concat(Texte(raten, 2, 1)))
+                  vorher.Add(Feld(f, "RKreditbezeichnung").Text)
                   MitDatei(f, "SpeichernUnterToolStripMenuItem1", "SaveFileDialog1", datei)
                   Schließe(f)
 
                   Dim g = Gezeigt(Of dLL_Ratenkredit.Form1)()
                   MitDatei(g, "ÖffnenToolStripMenuItem", "OpenFileDialog1", datei)
                   nachher.AddRange(Texte(Feld(g, "fgRKredit"), 1, 5).Concat(Texte(Feld(g, "fgRKredit"), 2, 1)))
+                  nachher.Add(Feld(g, "RKreditbezeichnung").Text)
                   g.Close()
               End Sub)
         IO.File.Delete(datei)
-        Assert.Equal({"01.01.2024", "250,5", "1 Monate", "12", "01.12.2024", "01.02.2024"}, vorher)
+        Assert.Equal({"01.01.2024", "250,5", "1 Monate", "12", "01.12.2024", "01.02.2024", "Haus Müllerstraße €"}, vorher)
         Assert.Equal(vorher, nachher)
     End Sub
 
