@@ -4,7 +4,9 @@ Imports C1.Win.C1FlexGrid
 ''' Writes a grid as displayed into a PDF that the user names in a save dialog: A4, landscape for
 ''' the wide tables (Querformat), the Kopfzeile lines at the top and the Fußzeile lines at the
 ''' bottom of every page, the grid's visible rows and columns between them, shrunk to the page
-''' width where wider. A page ends before each row whose UserData is "*" and wherever it is full.
+''' width where wider. A page ends before each row whose UserData is "*" and wherever it is full;
+''' where rows are marked so, the rows from one mark to the next are drawn lower (and their text
+''' smaller) if they would not fit on one page.
 ''' </summary>
 Public Class FlexPdfCreator
     Private Const Rand As Single = 36                   ' Seitenrand 0,5 Zoll
@@ -16,6 +18,7 @@ Public Class FlexPdfCreator
     Private ReadOnly FußSchrift As New Font("Tahoma", 8)
     Private ReadOnly Linie As New Pen(Color.Gray, 0.5)
     Private pdf As C1.C1Pdf.C1PdfDocument
+    Private Höhenmaßstab As Single                       ' Zeilenhöhe in Punkt je Pixel
 
     Public Sub New(ByVal fg As C1FlexGrid, ByVal Kopfzeile As String, ByVal Fußzeile As String, ByVal Querformat As Boolean)
         Me.fg = fg
@@ -55,12 +58,13 @@ Public Class FlexPdfCreator
         ' Pixels of the screen (96 to the inch) to points (72 to the inch), less where the grid is
         ' wider than the page.
         Maßstab = Math.Min(0.75F, Seite.Width / Math.Max(Breite, 1))
-        Dim Schrift As New Font(fg.Font.FontFamily, fg.Font.SizeInPoints * Maßstab / 0.75F, fg.Font.Style)
+        Höhenmaßstab = Math.Min(Maßstab, (Unten - Oben) / Math.Max(Titelhöhe(Titelzeilen) + Seitenhöhe(Titelzeilen), 1))
+        Dim Schrift As New Font(fg.Font.FontFamily, fg.Font.SizeInPoints * Höhenmaßstab / 0.75F, fg.Font.Style)
 
         Dim y As Single = Seitenanfang(Seite, Oben, Titelzeilen, Spalten, Maßstab, Schrift)
         For i = Titelzeilen To fg.Rows.Count - 1
             If fg.Rows(i).Height > 0 Then
-                If AufSeite > 0 And (Convert.ToString(fg.Rows(i).UserData) = "*" Or y + fg.Rows(i).Height * Maßstab > Unten) Then
+                If AufSeite > 0 And (Markiert(i) Or y + fg.Rows(i).Height * Höhenmaßstab > Unten) Then
                     pdf.NewPage()
                     y = Seitenanfang(Seite, Oben, Titelzeilen, Spalten, Maßstab, Schrift)
                     AufSeite = 0
@@ -71,6 +75,37 @@ Public Class FlexPdfCreator
         Next i
         pdf.Save(Dialog.FileName)
     End Sub
+
+    Private Function Markiert(ByVal i As Integer) As Boolean
+        Return Convert.ToString(fg.Rows(i).UserData) = "*"
+    End Function
+
+    ' The pixels of the shown title rows.
+    Private Function Titelhöhe(ByVal Titelzeilen As Integer) As Single
+        Dim i As Integer
+        Dim h As Single
+        For i = 0 To Math.Min(Titelzeilen, fg.Rows.Count) - 1
+            h = h + Math.Max(fg.Rows(i).Height, 0)
+        Next i
+        Return h
+    End Function
+
+    ' The pixels of the tallest run of shown rows from one mark to the next; 0 where no row is
+    ' marked, so that such a grid keeps its row height and breaks where a page is full.
+    Private Function Seitenhöhe(ByVal Titelzeilen As Integer) As Single
+        Dim i As Integer
+        Dim h, Höchste As Single
+        Dim Marken As Boolean
+        For i = Titelzeilen To fg.Rows.Count - 1
+            If Markiert(i) Then
+                Marken = True
+                h = 0
+            End If
+            h = h + Math.Max(fg.Rows(i).Height, 0)
+            Höchste = Math.Max(Höchste, h)
+        Next i
+        Return If(Marken, Höchste, 0)
+    End Function
 
     ' Kopfzeile and Fußzeile, then the title rows; gives where the next row starts.
     Private Function Seitenanfang(ByVal Seite As RectangleF, ByVal Oben As Single, ByVal Titelzeilen As Integer, ByVal Spalten As List(Of Integer), ByVal Maßstab As Single, ByVal Schrift As Font) As Single
@@ -92,7 +127,7 @@ Public Class FlexPdfCreator
 
     ' One grid row at y, its cells framed and their text as the grid shows it; gives the next y.
     Private Function Zeile(ByVal i As Integer, ByVal y As Single, ByVal x As Single, ByVal Spalten As List(Of Integer), ByVal Maßstab As Single, ByVal Schrift As Font) As Single
-        Dim h As Single = fg.Rows(i).Height * Maßstab
+        Dim h As Single = fg.Rows(i).Height * Höhenmaßstab
         Dim Format As New StringFormat
         Format.LineAlignment = StringAlignment.Center
         For Each j As Integer In Spalten

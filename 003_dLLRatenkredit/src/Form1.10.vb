@@ -394,22 +394,22 @@ Partial Public Class Form1
     ''' <summary>
     ''' Enables the credit-insurance inputs to match the chosen option. RadioButton14 turns all of
     ''' them off, 15 allows only the monthly premium, and 16 allows the total sum together with
-    ''' Combo11. With no button checked nothing changes.
+    ''' Combo15. With no button checked nothing changes.
     ''' </summary>
     Private Sub rbRK() Handles RadioButton14.CheckedChanged, RadioButton15.CheckedChanged, RadioButton16.CheckedChanged
         Try
             If RadioButton14.Checked Then
                 RSVMonatsrate.Enabled = False
                 RSVGesamtsumme.Enabled = False
-                Combo11.Enabled = False
+                Combo15.Enabled = False
             ElseIf RadioButton15.Checked Then
                 RSVMonatsrate.Enabled = True
                 RSVGesamtsumme.Enabled = False
-                Combo11.Enabled = False
+                Combo15.Enabled = False
             ElseIf RadioButton16.Checked Then
                 RSVMonatsrate.Enabled = False
                 RSVGesamtsumme.Enabled = True
-                Combo11.Enabled = True
+                Combo15.Enabled = True
             End If
         Catch
             TTs.Text = fehlertext

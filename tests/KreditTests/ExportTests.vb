@@ -125,24 +125,45 @@ Public Class ExportTests
 
     ' fgEfftableau: 904 payment rows, "*" on every 40th row; each page fits more than 40 rows, so
     ' the pages break at the marks alone, and each page has the footer.
+    ' 001's effective-rate tableau (portrait) and 003's plan of 120 rates (landscape, whose rows
+    ' would fill a page after 36): 40 rows a page, each page from one marked row to the next.
     <Fact>
     Public Sub PDF_Seiten_brechen_an_den_markierten_Zeilen_um()
-        Dim datei = IO.Path.Combine(Ordner, "Effektivzins.pdf")
-        Dim tableau As C1FlexGrid = Nothing
-        IO.File.Delete(datei)
+        Dim dateien = {IO.Path.Combine(Ordner, "Effektivzins.pdf"), IO.Path.Combine(Ordner, "Ratenplan.pdf")}
+        Dim tabellen(1) As C1FlexGrid
+        For Each datei In dateien
+            IO.File.Delete(datei)
+        Next
         AufUI(Sub()
                   Dim f = Berechnet("rb4")
                   fgVW(23, 1) = ""
-                  MitDialogen(Sub() Feld(f, "TabelleToolStripMenuItem").PerformClick(), Sub(d) Speichern(d, datei))
-                  tableau = Feld(f, "fgEfftableau")
+                  MitDialogen(Sub() Feld(f, "TabelleToolStripMenuItem").PerformClick(), Sub(d) Speichern(d, dateien(0)))
+                  tabellen(0) = Feld(f, "fgEfftableau")
                   f.Close()
+                  Dim r As New dLL_Ratenkredit.Form1
+                  r.Show()
+                  Application.DoEvents()
+                  Feld(r, "RAnzahl").Value = 120
+                  fgVW(23, 1) = ""
+                  MitDialogen(Sub() Feld(r, "Berechnen").PerformClick(),
+                              Sub(d) CType(If(TypeOf d Is dLL_Ratenkredit.BerechnenButton, Feld(d, "OK_Button"), d.Controls.OfType(Of Button)().First()), Button).PerformClick())
+                  MitDialogen(Sub() Feld(r, "TabelleToolStripMenuItem").PerformClick(), Sub(d) Speichern(d, dateien(1)))
+                  tabellen(1) = Feld(r, "fg")
+                  r.Close()
               End Sub)
-        Dim pdf = Seiten(datei)
-        Assert.Equal((tableau.Rows.Count - 1) \ 40 + 1, pdf.Length)
-        Assert.All(pdf, Sub(s) Assert.Contains("© syvibex-soft", s))
-        Assert.Contains(CDate(tableau(39, 1)).ToString("dd.MM.yyyy"), pdf(0))
-        Assert.DoesNotContain(CDate(tableau(40, 1)).ToString("dd.MM.yyyy"), pdf(0))
-        Assert.Contains(CDate(tableau(40, 1)).ToString("dd.MM.yyyy"), pdf(1))
+        Assert.Equal(122, tabellen(1).Rows.Count)
+        For k = 0 To 1
+            Dim pdf = Seiten(dateien(k))
+            Dim tableau = tabellen(k)
+            Dim datum = Function(i As Integer) CDate(tableau(i, k + 1)).ToString("dd.MM.yyyy")
+            Assert.Equal((tableau.Rows.Count - 1) \ 40 + 1, pdf.Length)
+            Assert.All(pdf, Sub(s) Assert.Contains("© syvibex-soft", s))
+            Assert.Contains(datum(39), pdf(0))
+            Assert.DoesNotContain(datum(40), pdf(0))
+            Assert.Contains(datum(40), pdf(1))
+            Assert.Contains(datum(79), pdf(1))
+            Assert.DoesNotContain(datum(80), pdf(1))
+        Next
     End Sub
 
     ' Needs the grid stand-in's Excel SaveGrid/LoadGrid and Verwaltungladen reading Excel (other

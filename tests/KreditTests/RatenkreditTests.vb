@@ -161,6 +161,8 @@ Public Class RatenkreditTests
         AufUI(Sub()
                   Dim f = Berechnet(Sub(x)
                                         Feld(x, "RBebkost").Value = 2
+                                        ' Without Restschuldversicherung (the default) only its own distribution is off.
+                                        Assert.Equal({True, False}, {Feld(x, "Combo11").Enabled, Feld(x, "Combo15").Enabled})
                                         Feld(x, "Combo11").SelectedIndex = verteilung
                                     End Sub)
                   Dim fg As C1FlexGrid = Feld(f, "fg")
