@@ -58,7 +58,8 @@ Public Class FlexPdfCreator
         ' Pixels of the screen (96 to the inch) to points (72 to the inch), less where the grid is
         ' wider than the page.
         Maßstab = Math.Min(0.75F, Seite.Width / Math.Max(Breite, 1))
-        Höhenmaßstab = Math.Min(Maßstab, (Unten - Oben) / Math.Max(Titelhöhe(Titelzeilen) + Seitenhöhe(Titelzeilen), 1))
+        ' One point to spare, so that rounding does not break a page before its last row.
+        Höhenmaßstab = Math.Min(Maßstab, (Unten - Oben - 1) / Math.Max(Titelhöhe(Titelzeilen) + Seitenhöhe(Titelzeilen), 1))
         Dim Schrift As New Font(fg.Font.FontFamily, fg.Font.SizeInPoints * Höhenmaßstab / 0.75F, fg.Font.Style)
 
         Dim y As Single = Seitenanfang(Seite, Oben, Titelzeilen, Spalten, Maßstab, Schrift)
