@@ -430,30 +430,23 @@ Namespace C1.Win.C1FlexGrid
         ' The next scrollable row or column that is not hidden, from index in direction step;
         ' index itself when there is none.
         Private Function NextVisibleRow(index As Integer, steps As Integer) As Integer
-            Dim result As Integer = index
-            Dim i As Integer = index
-            Dim left As Integer = Math.Abs(steps)
-            Dim dir As Integer = Math.Sign(steps)
-            Do While left > 0
-                i += dir
-                If i < FixedRows() OrElse i >= _rows.Count Then Exit Do
-                If RowHeight(i) > 0 Then
-                    result = i
-                    left -= 1
-                End If
-            Loop
-            Return result
+            Return NextVisible(index, steps, FixedRows(), _rows.Count, AddressOf RowHeight)
         End Function
 
         Private Function NextVisibleCol(index As Integer, steps As Integer) As Integer
+            Return NextVisible(index, steps, FixedCols(), _cols.Count, AddressOf ColWidth)
+        End Function
+
+        ' One axis of the two above: size gives a row's height or a column's width (0 when hidden).
+        Private Shared Function NextVisible(index As Integer, steps As Integer, fixedCount As Integer, count As Integer, size As Func(Of Integer, Integer)) As Integer
             Dim result As Integer = index
             Dim i As Integer = index
             Dim left As Integer = Math.Abs(steps)
             Dim dir As Integer = Math.Sign(steps)
             Do While left > 0
                 i += dir
-                If i < FixedCols() OrElse i >= _cols.Count Then Exit Do
-                If ColWidth(i) > 0 Then
+                If i < fixedCount OrElse i >= count Then Exit Do
+                If size(i) > 0 Then
                     result = i
                     left -= 1
                 End If
