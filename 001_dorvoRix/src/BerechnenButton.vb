@@ -115,13 +115,13 @@ Public Class BerechnenButton
     ''' the only early exit, and it leaves datok False.
     ''' </summary>
     Private Sub Aktion()
-        ' Any failure while copying is swallowed. The globals after the failing line keep their
-        ' previous values, and the action is still chosen below.
+        ' An empty rate field counts as 0, as the rb5 and rb6 branches below set it, so the copy
+        ' does not stop there and leave the globals after it at their previous values.
         Try
             datok = False
 
-            GB_AbzinsSt = AbzinsSt.Value
-            GB_Diszins = Diszins.Value
+            GB_AbzinsSt = If(IsDBNull(AbzinsSt.Value), 0, AbzinsSt.Value)
+            GB_Diszins = If(IsDBNull(Diszins.Value), 0, Diszins.Value)
             GB_Firstabgrenzdatum = FirstAbgrenz_Datum.Value
             GB_combo2_index = Combo2.SelectedIndex
             GB_combo3_index = Combo3.SelectedIndex
@@ -198,8 +198,8 @@ Public Class BerechnenButton
             GroupBox2.Enabled = False
             GroupBox3.Enabled = True
             GroupBox4.Enabled = False
-            ' The copy into GB_Diszins has already run, so this 0 reaches the global only on the
-            ' next Aktion call, e.g. from OK.
+            ' The copy above has already taken the empty field as 0 into GB_Diszins; this shows
+            ' the 0 in the field.
             If Diszins.Text = "" Then
                 Diszins.Value = 0
             End If
