@@ -159,6 +159,7 @@ Partial Public Class Form1
                 TA6.BackColor = System.Drawing.Color.FromArgb(255, 160, 122)
             Else
                 TA6.ReadOnly = True
+                TA6.ResetBackColor()
             End If
             GroupBox13.Visible = True
         Else
