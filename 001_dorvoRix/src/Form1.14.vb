@@ -17,6 +17,7 @@ Partial Public Class Form1
                     Exit For
                 End If
             Next
+            If k > fgSteu.Rows.Count - 1 Then k = fgSteu.Rows.Count - 1
             rest = 0
             gesamt = 0
             disagioverbrauch = 0
@@ -296,12 +297,12 @@ Partial Public Class Form1
                                 End If
                             End If
 
-                            runden(fgRAP(j, 11), 2)
                             If j > 2 Then
                                 fgRAP(j, 11) = fgRAP(j - 1, 11) - fgRAP(j, 9)
                             Else
                                 fgRAP(j, 11) = gesamt - fgRAP(j, 9)
                             End If
+                            runden(fgRAP(j, 11), 2)
 
                             If j > 2 Then
                                 fgRAP(j, 2) = aufgezinsen_bwt_abgrenz1 - aufgezinsen_bwt_abgrenz1_vor
