@@ -176,6 +176,7 @@ Partial Public Class Form1
                     Exit For
                 End If
             Next Zeile
+            If Zeile > fgSteu.Rows.Count - 1 Then Zeile = fgSteu.Rows.Count - 1
             For i = 2 To fgSt.Rows.Count - 1
                 fgSt.Item(i, 9) = fgSt.Item(i, 4) + fgSt.Item(i, 6) + fgSt.Item(i, 8)
                 ' KProz is the deductible percentage. Example: 10000 at 50 % gives 5000, and a 42
