@@ -351,7 +351,7 @@ Try
             Me.fgS.Location = New System.Drawing.Point(15000, 0)
             Me.fgSt.Location = New System.Drawing.Point(15000, 0)
 
-            Me.fgEfftableau.Select(0, 0, 0, 0)
+            Me.fgBarwerttableau.Select(0, 0, 0, 0)
             Me.fgBarwerttableau.Row = Me.fgBarwerttableau.Rows.Count - 1
 
             ' The last row is highlighted in column 8 with the "yellow" style. That style has to
