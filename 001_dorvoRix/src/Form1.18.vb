@@ -23,7 +23,7 @@ Partial Public Class Form1
             For i = 1 To 2
                 fgzins.Item(zeile, i) = ""
             Next
-            Dim r As C1.Win.C1FlexGrid.CellRange = fgzins.GetCellRange(fgzins.Row, 1, fgzins.Row, fgzins.Cols.Count - 1)
+            Dim r As C1.Win.C1FlexGrid.CellRange = fgzins.GetCellRange(zeile, 1, zeile, fgzins.Cols.Count - 1)
             r.Style = Me.fgzins.Styles("white")
             ' The grid is re-sorted after clearing. Restoring the cursor by row number then puts
             ' it on whatever entry the sort moved to that position, not necessarily the cleared
@@ -159,7 +159,7 @@ Partial Public Class Form1
             Next
             ' Column 5 is reset with False, not with an empty string.
             fgstilg.Item(zeile, 5) = False
-            Dim r As C1.Win.C1FlexGrid.CellRange = fgstilg.GetCellRange(fgstilg.Row, 1, fgstilg.Row, fgstilg.Cols.Count - 1)
+            Dim r As C1.Win.C1FlexGrid.CellRange = fgstilg.GetCellRange(zeile, 1, zeile, fgstilg.Cols.Count - 1)
             r.Style = Me.fgstilg.Styles("white")
             sortiergrid(fgstilg, 1)
             fgstilg.Row = zeile
@@ -281,7 +281,7 @@ Partial Public Class Form1
                 fggebühr.Item(zeile, i) = ""
             Next
             fggebühr.Item(zeile, 5) = False
-            Dim r As C1.Win.C1FlexGrid.CellRange = fggebühr.GetCellRange(fggebühr.Row, 1, fggebühr.Row, fggebühr.Cols.Count - 1)
+            Dim r As C1.Win.C1FlexGrid.CellRange = fggebühr.GetCellRange(zeile, 1, zeile, fggebühr.Cols.Count - 1)
             r.Style = Me.fggebühr.Styles("white")
             sortiergrid(fggebühr, 1)
             fggebühr.Row = zeile
@@ -383,7 +383,7 @@ Partial Public Class Form1
             Next
             ' Column 4 is reset with False, not with an empty string.
             fgrate.Item(zeile, 4) = False
-            Dim r As C1.Win.C1FlexGrid.CellRange = fgrate.GetCellRange(fgrate.Row, 1, fgrate.Row, fgrate.Cols.Count - 1)
+            Dim r As C1.Win.C1FlexGrid.CellRange = fgrate.GetCellRange(zeile, 1, zeile, fgrate.Cols.Count - 1)
             r.Style = Me.fgrate.Styles("white")
             sortiergrid(fgrate, 1)
             fgrate.Row = zeile
