@@ -71,7 +71,7 @@ Partial Public Class Form1
             For i = 1 To 2
                 fgAusz(zeile, i) = ""
             Next
-            Dim l As CellRange = Me.fgAusz.GetCellRange(Me.fgAusz.Row, 1, Me.fgAusz.Row, Me.fgAusz.Cols.Count - 1)
+            Dim l As CellRange = Me.fgAusz.GetCellRange(zeile, 1, zeile, Me.fgAusz.Cols.Count - 1)
             l.Style = Me.fgAusz.Styles("white")
             sortiergrid(fgAusz, 1)
             fgAusz.Row = zeile
@@ -262,7 +262,7 @@ Partial Public Class Form1
             For i = 1 To 2
                 fgSteu(zeile, i) = ""
             Next
-            Dim l As CellRange = Me.fgSteu.GetCellRange(Me.fgSteu.Row, 1, Me.fgSteu.Row, Me.fgSteu.Cols.Count - 1)
+            Dim l As CellRange = Me.fgSteu.GetCellRange(zeile, 1, zeile, Me.fgSteu.Cols.Count - 1)
             l.Style = Me.fgSteu.Styles("white")
             sortiergrid_Zahl(fgSteu, 1)
             fgSteu.Row = zeile
@@ -330,8 +330,8 @@ Partial Public Class Form1
     End Sub
     Private Sub fgSteu_cellchanged(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgSteu.CellChanged
         Try
-            ' Row 1 is left out of this check.
-            If e.Col = 1 And e.Row > 1 Then
+            ' The header row 0 is left out of this check.
+            If e.Col = 1 And e.Row > 0 Then
                 ' A tax year must be exactly four characters or empty. For example, "05" turns the
                 ' cell red and "2005" clears the mark. Only the length is checked, not the range
                 ' of the year.
