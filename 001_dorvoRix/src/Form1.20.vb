@@ -402,6 +402,8 @@ Partial Public Class Form1
             End If
         Catch except As Exception
             MsgBox("Fehler: " & except.Message)
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 End Class
