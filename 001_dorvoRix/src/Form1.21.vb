@@ -57,24 +57,27 @@ Partial Public Class Form1
             End Select
             Dim a_datum_za_neu As Date = CDate(Zahlungsdatum.Value)
             If Zahlungsdatum.Value <= Datum_Merk Then
-                ' Keeps day and month but takes the year of the last payout. The string is parsed
-                ' as day.month.year, so 29 February in a non-leap year throws and ends in the
-                ' error box.
-                a_datum_za_neu = CDate(a_datum_za_neu.Day & "." & a_datum_za_neu.Month & "." & CDate(Datum_Merk).Year)
+                ' Keeps day and month but takes the year of the last payout. 29 February becomes
+                ' 28 February when that year is not a leap year.
+                a_datum_za_neu = New Date(Datum_Merk.Year, a_datum_za_neu.Month, Math.Min(a_datum_za_neu.Day, Date.DaysInMonth(Datum_Merk.Year, a_datum_za_neu.Month)))
+                Dim za_basis As Date = a_datum_za_neu
+                Dim za_n As Integer = 0
                 If a_datum_za_neu >= Datum_Merk Then
                     ' Steps back by the period until on or before the payout, then one period
                     ' forward. Example: 15.11.2023, payout 10.08.2024, quarterly: 15.11.2024,
-                    ' 15.08.2024, 15.05.2024, then back to 15.08.2024. DateAdd clamps to the month
-                    ' end, so a 31st can come back as an earlier day.
+                    ' 15.08.2024, 15.05.2024, then back to 15.08.2024. Every step is counted from
+                    ' the start date, so a 31st clamped at a shorter month end does not carry over.
                     Do
-                        a_datum_za_neu = DateAdd(DateInterval.Month, 0 - c, a_datum_za_neu)
+                        za_n = za_n - c
+                        a_datum_za_neu = DateAdd(DateInterval.Month, za_n, za_basis)
                     Loop Until a_datum_za_neu <= Datum_Merk
-                    a_datum_za_neu = DateAdd(DateInterval.Month, c, a_datum_za_neu)
+                    a_datum_za_neu = DateAdd(DateInterval.Month, za_n + c, za_basis)
                 Else
                     ' Example: 15.03.2020, payout 10.08.2024, quarterly: 15.03.2024 goes to
                     ' 15.06.2024, then 15.09.2024, the first date strictly after the payout.
                     Do
-                        a_datum_za_neu = DateAdd(DateInterval.Month, c, a_datum_za_neu)
+                        za_n = za_n + c
+                        a_datum_za_neu = DateAdd(DateInterval.Month, za_n, za_basis)
                     Loop Until a_datum_za_neu > Datum_Merk
                 End If
                 XX_Z = True
@@ -92,15 +95,19 @@ Partial Public Class Form1
             End Select
             Dim a_datum_tilg_neu As Date = CDate(Tilgungsdatum.Value)
             If Tilgungsdatum.Value <= Datum_Merk Then
-                a_datum_tilg_neu = CDate(a_datum_tilg_neu.Day & "." & a_datum_tilg_neu.Month & "." & CDate(Datum_Merk).Year)
+                a_datum_tilg_neu = New Date(Datum_Merk.Year, a_datum_tilg_neu.Month, Math.Min(a_datum_tilg_neu.Day, Date.DaysInMonth(Datum_Merk.Year, a_datum_tilg_neu.Month)))
+                Dim tilg_basis As Date = a_datum_tilg_neu
+                Dim tilg_n As Integer = 0
                 If a_datum_tilg_neu >= Datum_Merk Then
                     Do
-                        a_datum_tilg_neu = DateAdd(DateInterval.Month, 0 - c, a_datum_tilg_neu)
+                        tilg_n = tilg_n - c
+                        a_datum_tilg_neu = DateAdd(DateInterval.Month, tilg_n, tilg_basis)
                     Loop Until a_datum_tilg_neu <= Datum_Merk
-                    a_datum_tilg_neu = DateAdd(DateInterval.Month, c, a_datum_tilg_neu)
+                    a_datum_tilg_neu = DateAdd(DateInterval.Month, tilg_n + c, tilg_basis)
                 Else
                     Do
-                        a_datum_tilg_neu = DateAdd(DateInterval.Month, c, a_datum_tilg_neu)
+                        tilg_n = tilg_n + c
+                        a_datum_tilg_neu = DateAdd(DateInterval.Month, tilg_n, tilg_basis)
                     Loop Until a_datum_tilg_neu > Datum_Merk
                 End If
                 XX_T = True
