@@ -37,7 +37,7 @@ Partial Public Class Form1
 
             Next
 
-            fg.Rows(0).TextAlign = TextAlignEnum.CenterCenter
+            fgD.Rows(0).TextAlign = TextAlignEnum.CenterCenter
 
             fgD.Cols(1).Width = 80
             fgD.Cols(2).Width = 0
