@@ -166,11 +166,11 @@ Partial Public Class Form1
                 TabC.SelectedIndex = 0
                 TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = "Bitte geben Sie die Zinsbindungsdauer ein."
-                Disagio.BackColor = Color.FromArgb(255, 160, 122)
-                Disagio.Focus()
+                Zinsbindung.BackColor = Color.FromArgb(255, 160, 122)
+                Zinsbindung.Focus()
                 Exit Sub
             Else
-                Disagio.BackColor = Color.Empty
+                Zinsbindung.BackColor = Color.Empty
             End If
 
             If RadioButton5.Checked And Zinsbindungsdatum.Text = "" Then
