@@ -53,6 +53,7 @@ Partial Public Class Form1
                 Kopfzeile = Extra_Headline
             End If
         End If
+        dialog.Dispose()
 
 
         Try
@@ -125,6 +126,7 @@ Partial Public Class Form1
                 Kopfzeile = Extra_Headline
             End If
         End If
+        ddialog.Dispose()
 
         Try
             If Druckart < 3 Then
