@@ -375,7 +375,7 @@ Partial Public Class Form1
             tfok.Text = docname
             tfok.StartPosition = FormStartPosition.Manual
             tfok.WindowState = FormWindowState.Maximized
-            fg.Select(0, 0, 0, 0)
+            fgEfftableau.Select(0, 0, 0, 0)
             Me.fgEfftableau.PrintParameters.HeaderFont = New System.Drawing.Font("Tahoma", 12, FontStyle.Bold)
             ' The header shows Kopfzeile and effzi, and the footer is whatever Fußzeile holds at
             ' this moment.
@@ -386,9 +386,8 @@ Partial Public Class Form1
 
     End Sub
     Private Sub RückgängigToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RückgängigToolStripMenuItem.Click
-        ' Acts on whichever control has focus: it jumps to the end and deletes one character.
-        SendKeys.Send("{end}")
-        SendKeys.Send("{Backspace}")
+        ' Acts on whichever control has focus: it sends the undo shortcut to it.
+        SendKeys.Send("^(Z)")
     End Sub
     Private Sub AusschneidenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AusschneidenToolStripMenuItem.Click
         ' Selects the focused field from Home to End before the shortcut, so cut acts on the whole
@@ -464,6 +463,7 @@ Partial Public Class Form1
         ' directly. Any other mode leaves BerechnenAktion at its last value.
         If Aufrufmodus = 0 Then
             BerechnenTest.ShowDialog()
+            BerechnenTest.Dispose()
         ElseIf Aufrufmodus = 1 Then
             BerechnenAktion = 1
         ElseIf Aufrufmodus = 2 Then
@@ -525,9 +525,9 @@ Partial Public Class Form1
             Case 1
                 Ablösetermin.Value = Kreditdatum.Value
                 ' Index 1 locks Ablösetermin to Kreditdatum, and Kreditdatum_valuechanged keeps
-                ' the two in sync. GroupBox9 visibility is not touched here, so it keeps the state
-                ' of the previous choice.
+                ' the two in sync. GroupBox9 is shown again like the other inputs.
                 Ablösetermin.ReadOnly = True
+                GroupBox9.Visible = True
                 RZins.Visible = True
                 BebGeb.Visible = True
                 RZins.Visible = True
