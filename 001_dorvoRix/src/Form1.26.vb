@@ -250,6 +250,7 @@ Partial Public Class Form1
                 ' message box below.
                 TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = fehlertext
+                Me.Cursor = Cursors.Default
 
             End Try
 
