@@ -193,6 +193,7 @@ Partial Public Class Form1
             Catch
                 ' Failures after pdf_Überschrift land here and show in the status bar. Only
                 ' earlier failures reach the message box below.
+                Cursor = Cursors.Default
                 TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = fehlertext
             End Try
@@ -230,6 +231,8 @@ Partial Public Class Form1
                 Cursor = Cursors.Default
                 Ergebnis_Nacheinstellung()
             Catch
+                Cursor = Cursors.Default
+                Ergebnis_Nacheinstellung()
                 TTs.BackColor = Color.FromArgb(255, 160, 122)
                 TTs.Text = fehlertext
             End Try
@@ -250,7 +253,8 @@ Partial Public Class Form1
 
     Private Sub ErgebnisToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ErgebnisToolStripMenuItem1.Click
         Try
-            With New ÜbSchrift
+            Using dlg As New ÜbSchrift
+            With dlg
                 Dim k As Integer
                 Dim zeile As String
                 Dim schrift_winkel As Integer
@@ -297,11 +301,15 @@ Partial Public Class Form1
                 ' name, so the first header line is empty. With one, "&L" appears twice at the
                 ' start.
                 Kopfzeile = "&L" & Kopfzeile & vbCr & combo1.Text & " " & Bezeichnung.Text
-                With fgErgebnisKurz
-                    Excel_Export(fgErgebnisKurz, Excel_Speicherort, False)
-                End With
-                Ergebnis_Nacheinstellung()
+                Try
+                    With fgErgebnisKurz
+                        Excel_Export(fgErgebnisKurz, Excel_Speicherort, False)
+                    End With
+                Finally
+                    Ergebnis_Nacheinstellung()
+                End Try
             End With
+            End Using
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try
