@@ -112,7 +112,7 @@ Partial Public Class Form1
         Me.KeyPreview = False
     End Sub
     Private Sub QE_lostfocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles QE.LostFocus
-        Me.KeyPreview = False
+        Me.KeyPreview = True
     End Sub
 #Region "Zugangsschutz"
 
