@@ -68,7 +68,7 @@ Partial Public Class Form1
         fgSt.Location = New System.Drawing.Point(15000, 0)
 
 
-        fgEfftableau.Select(0, 0, 0, 0)
+        fgBarwerttableau.Select(0, 0, 0, 0)
         fgBarwerttableau.Row = fgBarwerttableau.Rows.Count - 1
         ' Assumes the filled table has at least nine columns and a style named "yellow".
         c = fgBarwerttableau.GetCellRange(fgBarwerttableau.Rows.Count - 1, 8, fgBarwerttableau.Rows.Count - 1, 8)
