@@ -94,7 +94,7 @@ Partial Public Class Form1
                 s = Mid$(s, Len(s) - 3, 4)
                 ' Checked even though the dialog filter is set, because the user can type any
                 ' name into the dialog.
-                If s <> ".PKR" Then
+                If UCase(s) <> ".PKR" Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung " & ".PKR sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     openmoken = False
