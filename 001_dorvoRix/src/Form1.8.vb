@@ -259,10 +259,12 @@ Partial Public Class Form1
             ausblenden()
             KeyPreview = True
             Cursor = Cursors.Default
-        Catch
-            ' Any failure shows fehlertext in the status text and restores the cursor. Fields set
-            ' before the error keep their loaded values.
-            TTs.Text = fehlertext
+        Catch ex As Exception
+            ' Any failure shows fehlertext and the error message in the status text, ends the load
+            ' state and restores the cursor. Fields set before the error keep their loaded values.
+            öffnenstart = False
+            datenänderung = False
+            TTs.Text = fehlertext + " " + ex.Message
             Cursor = Cursors.Default
         End Try
     End Sub
@@ -271,6 +273,7 @@ Partial Public Class Form1
     Private Sub speichernunter()
         Try
             ' Runs before SaveGrid so that EG is written after Eingabedaten() has run.
+            Dim geändert As Boolean = datenänderung
             Eingabedaten()
             ' An existing file name pre-fills the dialog. The filter is set only when no name
             ' exists yet.
@@ -288,6 +291,8 @@ Partial Public Class Form1
                 ' the same file.
                 OpenFileDialog1.FileName = Dateiname
                 Text = "Kredite - Vorfälligkeitsentschädigungen und mehr " + Programmname + "     " + Dateiname
+            Else
+                datenänderung = geändert
             End If
         Catch ex As Exception
             MsgBox("Fehler: " + ex.Message)
