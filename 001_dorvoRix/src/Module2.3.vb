@@ -226,9 +226,8 @@ Partial Public Module Module2
         Datumwandler(ptag2, pmonat2, pjahr2, pdat2)
 
 
-        ' Leap year test: 29.02 of the year only parses as a date in a leap year. This needs pdat
-        ' to be "dd.mm.yyyy".
-        schalttag1 = "29.02." & Trim(Mid(pdat1, 7, 4))
+        ' Leap year test: 29.02 of the year only parses as a date in a leap year.
+        schalttag1 = "29.02." & Trim(pjahr1)
         If IsDate(schalttag1) Then
             schalttaginhalt1 = 1
 
@@ -237,7 +236,7 @@ Partial Public Module Module2
 
         End If
 
-        schalttag2 = "29.02." & Trim(Mid(pdat2, 7, 4))
+        schalttag2 = "29.02." & Trim(pjahr2)
         If IsDate(schalttag2) Then
             schalttaginhalt2 = 1
 
