@@ -52,9 +52,12 @@ Partial Public Module Module2
 
                             'Restschuld    Summe Annuität + negative Tilgung
                             fg(i, 13) = fg(i, 1)
-                            ' This reads the next row's date without checking whether row i is
-                            ' the last one.
-                            ZinstagePANGV(fg(i, 2), fg(i + 1, 2), fg(i, 14))
+                            ' The last row has no following date, so its interest days are 0.
+                            If i < fg.Rows.Count - 1 Then
+                                ZinstagePANGV(fg(i, 2), fg(i + 1, 2), fg(i, 14))
+                            Else
+                                fg(i, 14) = 0 'Zinstage
+                            End If
                             'Zins
                             fg(i, 16) = fg(i, 13)
                             'Zins für den Zeitraum (Nominalzins · Zinstage / 360)
@@ -81,7 +84,11 @@ Partial Public Module Module2
                         fg(i, 12) = fg(i - 1, 12) + fg(i, 5) - fg(i, 11) 'also gesamt in Höhe der Tilgung
                         fg(i, 13) = fg(i, 1) - fg(i, 11)
                         runden(fg(i, 13), 2) 'aufrunden
-                        ZinstagePANGV(fg(i, 2), fg(i + 1, 2), fg(i, 14))
+                        If i < fg.Rows.Count - 1 Then
+                            ZinstagePANGV(fg(i, 2), fg(i + 1, 2), fg(i, 14))
+                        Else
+                            fg(i, 14) = 0 'Zinstage
+                        End If
                         fg(i, 16) = fg(i, 13)
                         ' Interest is rate/100 × days/360 × balance. At 6 % over 30 days on
                         ' 10,000.00 this gives 50.00.
@@ -223,7 +230,11 @@ Partial Public Module Module2
                         ' Columns 6, 7 and 8 are added once to the balance at the interest
                         ' change.
                         fg(i, 13) = fg(i, 1) + fg(i, 6) + fg(i, 7) + fg(i, 8) 'Restschuld (neue Zinshöhe und einmalige Gebühr)
-                        ZinstagePANGV(fg(i, 2), fg(i + 1, 2), fg(i, 14)) 'Zinstage berechnen
+                        If i < fg.Rows.Count - 1 Then
+                            ZinstagePANGV(fg(i, 2), fg(i + 1, 2), fg(i, 14)) 'Zinstage berechnen
+                        Else
+                            fg(i, 14) = 0 'Zinstage
+                        End If
                         fg(i, 16) = fg(i, 13) 'Zins
                         fg(i, 17) = fg(i, 9) / 100 * fg(i, 14) / 360 * fg(i, 16)
                         fg(i, 18) = fg(i - 1, 18) + fg(i, 17)
