@@ -191,7 +191,11 @@ Partial Public Module Module2
                             End If
                             .Item(zeile, 12) = .Item(zeile - 1, 12) + .Item(zeile, 5)
                             .Item(zeile, 13) = .Item(zeile, 1)
-                            ZinstagePANGV(.Item(zeile, 2), .Item(zeile + 1, 2), .Item(zeile, 14))
+                            If zeile < .Rows.Count - 1 Then              'Taggenaue Zinsberechnung
+                                ZinstagePANGV(.Item(zeile, 2), .Item(zeile + 1, 2), .Item(zeile, 14))
+                            Else
+                                .Item(zeile, 14) = 0
+                            End If
                             .Item(zeile, 16) = .Item(zeile, 13)             'Auszahlsumme ist identisch mit Restschuld + gutgeschriebene Einzahlung !!
                             ' Day-exact interest on a 360-day year, not rounded here. Example:
                             ' 0.04 * 30 / 360 * 10000 = 33.33.
@@ -231,7 +235,11 @@ Partial Public Module Module2
                             .Item(zeile, 12) = .Item(zeile - 1, 12) + .Item(zeile, 5) - .Item(zeile, 11)
                             .Item(zeile, 13) = .Item(zeile, 1) - .Item(zeile, 11)
                             runden(.Item(zeile, 13), 2)
-                            ZinstagePANGV(.Item(zeile, 2), .Item(zeile + 1, 2), .Item(zeile, 14))
+                            If zeile < .Rows.Count - 1 Then              'Taggenaue Zinsberechnung
+                                ZinstagePANGV(.Item(zeile, 2), .Item(zeile + 1, 2), .Item(zeile, 14))
+                            Else
+                                .Item(zeile, 14) = 0
+                            End If
                             .Item(zeile, 16) = .Item(zeile, 13)
                             .Item(zeile, 17) = (.Item(zeile, 9) / 100) * .Item(zeile, 14) / 360 * .Item(zeile, 16)
                             .Item(zeile, 18) = .Item(zeile - 1, 18) + .Item(zeile, 17)
@@ -445,7 +453,11 @@ Partial Public Module Module2
                             .Item(zeile, 9) = .Item(zeile - 1, 9)
                             .Item(zeile, 12) = .Item(zeile - 1, 12)
                             .Item(zeile, 13) = .Item(zeile, 1) + .Item(zeile, 6) + .Item(zeile, 7) + .Item(zeile, 8)
-                            ZinstagePANGV(.Item(zeile, 2), .Item(zeile + 1, 2), .Item(zeile, 14))
+                            If zeile < .Rows.Count - 1 Then              'Taggenaue Zinsberechnung
+                                ZinstagePANGV(.Item(zeile, 2), .Item(zeile + 1, 2), .Item(zeile, 14))
+                            Else
+                                .Item(zeile, 14) = 0
+                            End If
                             .Item(zeile, 16) = .Item(zeile, 13)
                             .Item(zeile, 17) = (.Item(zeile, 9) / 100) * .Item(zeile, 14) / 360 * .Item(zeile, 16)
                             .Item(zeile, 18) = .Item(zeile - 1, 18) + .Item(zeile, 17)
