@@ -14,6 +14,9 @@ Partial Public Module Module2
         Dim secellrange As C1.Win.C1FlexGrid.CellRange
 
         sst.BackColor = System.Drawing.Color.White
+        If fgsort.Rows.Count < 2 Then
+            Exit Sub
+        End If
         Module1.EditorAn = False
 
         i = 0
@@ -71,6 +74,9 @@ Partial Public Module Module2
         Dim sst As C1.Win.C1FlexGrid.CellStyle = fgsort.Styles.Add("white")
         Dim secellrange As C1.Win.C1FlexGrid.CellRange
         sst.BackColor = System.Drawing.Color.White
+        If fgsort.Rows.Count < 2 Then
+            Exit Sub
+        End If
 
         i = 0
         Do
