@@ -3,10 +3,6 @@ Public Class Notizblock
         Me.Close()
     End Sub
 
-    Private Sub Form1_formclosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Me.Close()
-    End Sub
-
     Private Sub Notizblock_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Shows Notiz_string each time the form loads; this form never writes edits back to it.
         QE.Text = Notiz_string
