@@ -17,6 +17,7 @@ Public Class Form1
             ' only after that.
             Dim eRechner As dorvoRix.Form1 = New dorvoRix.Form1
             eRechner.ShowDialog()
+            eRechner.Dispose()
             Me.Cursor = Cursors.Default
         Catch : End Try
     End Sub
@@ -29,6 +30,7 @@ Public Class Form1
             Me.Cursor = Cursors.WaitCursor
             Dim eRechner As dLL_Ratenkredit.Form1 = New dLL_Ratenkredit.Form1
             eRechner.ShowDialog()
+            eRechner.Dispose()
             Me.Cursor = Cursors.Default
         Catch : End Try
     End Sub
@@ -42,7 +44,10 @@ Public Class Form1
             ' starts, not while it runs.
             Process.Start(apath + "\KreditrechnerB.exe")
             Me.Cursor = Cursors.Default
-        Catch : End Try
+        Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            MsgBox("KreditrechnerB.exe konnte nicht gestartet werden." + ControlChars.Cr + ex.Message, MsgBoxStyle.Exclamation)
+        End Try
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -66,6 +71,7 @@ Public Class Form1
             Me.Cursor = Cursors.WaitCursor
             Dim eRechner As dorvoRix.Form1 = New dorvoRix.Form1
             eRechner.ShowDialog()
+            eRechner.Dispose()
             Me.Cursor = Cursors.Default
         Catch ex As Exception
         End Try
@@ -77,6 +83,8 @@ Public Class Form1
             Process.Start(apath + "\KreditrechnerB.exe")
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            MsgBox("KreditrechnerB.exe konnte nicht gestartet werden." + ControlChars.Cr + ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
@@ -86,6 +94,7 @@ Public Class Form1
             Me.Cursor = Cursors.WaitCursor
             Dim eRechner As dLL_Ratenkredit.Form1 = New dLL_Ratenkredit.Form1
             eRechner.ShowDialog()
+            eRechner.Dispose()
             Me.Cursor = Cursors.Default
         Catch : End Try
     End Sub
