@@ -8,6 +8,8 @@ Public Class BerechnenButton
     ''' True.
     ''' </summary>
     Private datok As Boolean = False
+    ' True while a button closes the form with its own result.
+    Private gewaehlt As Boolean = False
 
     Private Sub Berechnen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Cursor = Cursors.Default
@@ -136,10 +138,14 @@ Public Class BerechnenButton
     End Sub
 
     Private Sub Abbrechen_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Abbrechen_Button.Click
-        ' 0 tells the caller nothing was chosen. Closing by the title bar skips this and leaves
-        ' the value Aktion last set.
+        ' 0 tells the caller nothing was chosen. Closing by the title bar gives 0 as well.
         BerechnenAktion = 0
         Me.Close()
+    End Sub
+
+    Private Sub BerechnenButton_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If Not gewaehlt Then BerechnenAktion = 0
+        gewaehlt = False
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
@@ -147,11 +153,15 @@ Public Class BerechnenButton
         ' Recomputes from the final control state. Combo changes made while their radio button was
         ' already checked raise no CheckedChanged.
         Aktion()
-        If datok = True Then Me.Close()
+        If datok = True Then
+            gewaehlt = True
+            Me.Close()
+        End If
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         BerechnenAktion = -1
+        gewaehlt = True
         Me.Close()
     End Sub
 
@@ -166,6 +176,7 @@ Public Class BerechnenButton
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs)
         BerechnenAktion = -2
+        gewaehlt = True
         Me.Close()
     End Sub
 End Class
