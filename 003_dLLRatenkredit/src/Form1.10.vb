@@ -346,6 +346,8 @@ Partial Public Class Form1
             TTs.BackColor = Color.FromArgb(255, 160, 122)
             TTs.Text = fehlertext
         End Try
+        ÜbS.Dispose()
+        Berechnen1.Dispose()
         Cursor = Cursors.Default
     End Sub
 
@@ -488,7 +490,7 @@ Partial Public Class Form1
                 .StartPosition = FormStartPosition.Manual
                 .WindowState = FormWindowState.Maximized
             End With
-            fg.Select(0, 0, 0, 0)
+            fgEfftableau.Select(0, 0, 0, 0)
             Me.fgEfftableau.PrintParameters.HeaderFont = New Font("Tahoma", 12, FontStyle.Bold)
             Me.fgEfftableau.PrintGrid(docname, PrintGridFlags.ShowPrintDialog, "Effektivzinssatz  " & Kopfzeile & " " & effzi & " %", Fußzeile)
         Catch
