@@ -148,6 +148,8 @@ Partial Public Class Form1
 
 				effBerArt = fgVW(1, 1)
 
+				fg.Clear()
+
 				Zahlungsreihe(fg, heute1, -Kredit.Value, "Zahlung", 1, 1, 1, 1, 0, 0, 1000000000000000.0, -100000000000000000.0, 0, 255, False, 1, 1, 1, 0)
 				Zahlungsreihe(fg, Ratenzeitpunkt, Rate.Value, "Zahlung", Laufmona.Value, 1, 1, 1, 0, 0, 1000000000000000.0, -100000000000000000.0, 0, 255, False, 2, 1, 1, 0)
 
@@ -206,6 +208,8 @@ Partial Public Class Form1
 
 				Ratenzeitpunkt = DateAdd(DateInterval.Month, 1, heute1)
 
+				fg.Clear()
+
 				Zahlungsreihe(fg, heute1, -Kredit.Value, "Zahlung", 1, 1, 1, 1, 0, 0, 1000000000000000.0, -100000000000000000.0, 0, 255, False, 1, 1, 1, 0)
 				Zahlungsreihe(fg, Ratenzeitpunkt, Rate.Value, "Zahlung", Laufmona.Value, 1, 1, 1, 0, 0, 1000000000000000.0, -100000000000000000.0, 0, 255, False, 2, 1, 1, 0)
 
@@ -249,6 +253,7 @@ Partial Public Class Form1
 			If Nebenrechnen = False Then
 				If Aufrufmodus = 0 Then
 					Berechnen.ShowDialog()
+					Berechnen.Dispose()
 				End If
 			Else
 				BerechnenAktion = 1 'Berechnungsbutton war ausgelöst
@@ -266,6 +271,7 @@ Partial Public Class Form1
 
 			Me.Cursor = Cursors.Default
 		Catch ex As Exception
+			Me.Cursor = Cursors.Default
 			MsgBox("Fehler: " & ex.Message)
 		End Try
 	End Sub
@@ -352,6 +358,8 @@ Partial Public Class Form1
 			TTs.BackColor = Color.FromArgb(255, 160, 122)
 			TTs.Text = fehlertext
 		End Try
+		ÜS.Dispose()
+		Berechnen.Dispose()
 
 		Me.Cursor = Cursors.Default
 	End Sub
