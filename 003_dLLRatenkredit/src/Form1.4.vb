@@ -33,6 +33,7 @@ Partial Public Class Form1
         If Aufrufmodus = 0 Then   'Modus
             Dim Bb As New BerechnenButton
             Bb.ShowDialog()
+            Bb.Dispose()
         Else
             If Aufrufmodus = 3 Then
                 BerechnenAktion = 1
@@ -298,11 +299,10 @@ Partial Public Class Form1
             OpenFileDialog1.Filter = "Kreditdateien (*.RAK)|*.RAK"
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then  'Filter RAK 9.7.2022
                 Dim Endung As String = OpenFileDialog1.FileName
-                ' Mid$ takes the last four characters of the full path. Under Option Compare
-                ' Binary, the default, the test is case-sensitive, so a name ending in ".rak" is
-                ' rejected here even though the dialog filter shows it.
+                ' Mid$ takes the last four characters of the full path. The test ignores case,
+                ' so a name ending in ".rak", which the dialog filter shows, is accepted as well.
                 Endung = Mid$(Endung, Len(Endung) - 3, 4)
-                If Endung <> ".RAK" Then
+                If UCase(Endung) <> ".RAK" Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .RAK sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     ' openmoken = False tells later steps that no file was loaded.
