@@ -87,6 +87,7 @@ Partial Public Class Form1
     '...........................................................................................................
     Private Sub speichernunter()
         Try
+            Dim geändert As Boolean = datenänderung
             Eingabedaten()
             SaveFileDialog1.Filter = "(*.RAK)|*.RAK"
             ' Cancelling leaves Dateiname and the title unchanged.
@@ -100,6 +101,8 @@ Partial Public Class Form1
                 ' file.
                 OpenFileDialog1.FileName = Dateiname
                 Me.Text = "Ratenkredit" & Programmname & "     " & Dateiname
+            Else
+                datenänderung = geändert
             End If
         Catch
             TTs.Text = fehlertext
