@@ -49,6 +49,8 @@ Partial Public Class Form1
             ElseIf e.Col = 2 Then
                 If Not (e.KeyChar = ","c Or e.KeyChar = "0"c Or e.KeyChar = "1"c Or e.KeyChar = "2"c Or e.KeyChar = "3"c Or e.KeyChar = "4"c Or e.KeyChar = "5"c Or e.KeyChar = "6"c Or e.KeyChar = "7"c Or e.KeyChar = "8"c Or e.KeyChar = "9"c Or e.KeyChar = Chr(127) Or e.KeyChar = Chr(Keys.Back)) Then
                     e.Handled = True
+                    e.KeyChar = Nothing
+                    Exit Sub
                 ElseIf e.KeyChar = ","c Then
                     ' A comma may only follow at least one typed character. inhalt starts empty in
                     ' every cell, so text already stored in the cell is not seen by this check or
@@ -76,7 +78,7 @@ Partial Public Class Form1
                 ausblenden()
                 datenänderung = True
             End If
-            ' The comma refusals above exit early and skip this call. Every other key reaches it,
+            ' The refusals in column 2 exit early and skip this call. Every other key reaches it,
             ' including those refused in the date column.
             zahl(inhalt, e.KeyChar)
 
@@ -180,6 +182,8 @@ Partial Public Class Form1
             ElseIf e.Col = 2 Then
                 If Not (e.KeyChar = ","c Or e.KeyChar = "0"c Or e.KeyChar = "1"c Or e.KeyChar = "2"c Or e.KeyChar = "3"c Or e.KeyChar = "4"c Or e.KeyChar = "5"c Or e.KeyChar = "6"c Or e.KeyChar = "7"c Or e.KeyChar = "8"c Or e.KeyChar = "9"c Or e.KeyChar = Chr(127) Or e.KeyChar = Chr(Keys.Back)) Then
                     e.Handled = True
+                    e.KeyChar = Nothing
+                    Exit Sub
                 ElseIf e.KeyChar = ","c Then
                     If Len(inhalt) = 0 Then
                         e.Handled = True
@@ -302,6 +306,8 @@ Partial Public Class Form1
             ElseIf e.Col = 3 Then
                 If Not (e.KeyChar = ","c Or e.KeyChar = "0"c Or e.KeyChar = "1"c Or e.KeyChar = "2"c Or e.KeyChar = "3"c Or e.KeyChar = "4"c Or e.KeyChar = "5"c Or e.KeyChar = "6"c Or e.KeyChar = "7"c Or e.KeyChar = "8"c Or e.KeyChar = "9"c Or e.KeyChar = Chr(127) Or e.KeyChar = Chr(Keys.Back)) Then
                     e.Handled = True
+                    e.KeyChar = Nothing
+                    Exit Sub
                 ElseIf e.KeyChar = ","c Then
                     If Len(inhalt) = 0 Then
                         e.Handled = True
@@ -405,6 +411,8 @@ Partial Public Class Form1
             ElseIf e.Col = 2 Then
                 If Not (e.KeyChar = ","c Or e.KeyChar = "0"c Or e.KeyChar = "1"c Or e.KeyChar = "2"c Or e.KeyChar = "3"c Or e.KeyChar = "4"c Or e.KeyChar = "5"c Or e.KeyChar = "6"c Or e.KeyChar = "7"c Or e.KeyChar = "8"c Or e.KeyChar = "9"c Or e.KeyChar = Chr(127) Or e.KeyChar = Chr(Keys.Back)) Then
                     e.Handled = True
+                    e.KeyChar = Nothing
+                    Exit Sub
                 ElseIf e.KeyChar = ","c Then
                     If Len(inhalt) = 0 Then
                         e.Handled = True

@@ -99,6 +99,8 @@ Partial Public Class Form1
                 If e.KeyChar = "," Or e.KeyChar = "0" Or e.KeyChar = "1" Or e.KeyChar = "2" Or e.KeyChar = "3" Or e.KeyChar = "4" Or e.KeyChar = "5" Or e.KeyChar = "6" Or e.KeyChar = "7" Or e.KeyChar = "8" Or e.KeyChar = "9" Or e.KeyChar = Chr(127) Or e.KeyChar = Chr(8) Then
                 Else
                     e.Handled = True
+                    e.KeyChar = Nothing
+                    Exit Sub
                 End If
                 If e.KeyChar = "," Then
                     ' The comma is refused when the cell is still empty or already holds one, so
@@ -202,6 +204,8 @@ Partial Public Class Form1
                 If e.KeyChar = "," Or e.KeyChar = "0" Or e.KeyChar = "1" Or e.KeyChar = "2" Or e.KeyChar = "3" Or e.KeyChar = "4" Or e.KeyChar = "5" Or e.KeyChar = "6" Or e.KeyChar = "7" Or e.KeyChar = "8" Or e.KeyChar = "9" Or e.KeyChar = Chr(127) Or e.KeyChar = Chr(8) Then
                 Else
                     e.Handled = True
+                    e.KeyChar = Nothing
+                    Exit Sub
                 End If
                 If e.KeyChar = "," Then
                     If Len(inhalt) = 0 Then
@@ -287,6 +291,8 @@ Partial Public Class Form1
                 If e.KeyChar = "," Or e.KeyChar = "0" Or e.KeyChar = "1" Or e.KeyChar = "2" Or e.KeyChar = "3" Or e.KeyChar = "4" Or e.KeyChar = "5" Or e.KeyChar = "6" Or e.KeyChar = "7" Or e.KeyChar = "8" Or e.KeyChar = "9" Or e.KeyChar = Chr(127) Or e.KeyChar = Chr(8) Then
                 Else
                     e.Handled = True
+                    e.KeyChar = Nothing
+                    Exit Sub
                 End If
                 If e.KeyChar = "," Then
                     If Len(inhalt) = 0 Then

@@ -287,6 +287,8 @@ Partial Public Class Form1
             ElseIf e.Col = 2 Then
                 If Not (e.KeyChar = "," Or e.KeyChar = "0" Or e.KeyChar = "1" Or e.KeyChar = "2" Or e.KeyChar = "3" Or e.KeyChar = "4" Or e.KeyChar = "5" Or e.KeyChar = "6" Or e.KeyChar = "7" Or e.KeyChar = "8" Or e.KeyChar = "9" Or e.KeyChar = Chr(127) Or e.KeyChar = Chr(8)) Then
                     e.Handled = True
+                    e.KeyChar = Chr(0)
+                    Exit Sub
                 ElseIf e.KeyChar = "," Then
                     ' The check uses the keystroke buffer, not the cell text. A comma is refused
                     ' as the first character and whenever the buffer already holds one, so at most
