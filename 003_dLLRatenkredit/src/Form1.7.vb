@@ -29,7 +29,7 @@ Partial Public Class Form1
             End If
         End If
         '=====================================================================================================================
-        If fgRKredit.Item(fgRKredit.Row, 4) = "" Or fgRKredit.Item(fgRKredit.Row, 4) = "0" Then localraufmitbereich = 0
+        If fgRKredit.Row > 0 AndAlso (fgRKredit.Item(fgRKredit.Row, 4) = "" Or fgRKredit.Item(fgRKredit.Row, 4) = "0") Then localraufmitbereich = 0
 
         If fgRKredit.Row > 0 Then
 
