@@ -35,6 +35,8 @@ Partial Public Class Form1
         Catch
             TTs.Text = fehlertext
 
+        Finally
+            Cursor = Cursors.Default
         End Try
 
     End Sub
