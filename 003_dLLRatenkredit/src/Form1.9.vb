@@ -368,9 +368,9 @@ Partial Public Class Form1
                 If hi7 > 0.8 * RDarlehensbetrag.Value And hi7 < RDarlehensbetrag.Value Then
                     Dim hii = MsgBox("Die Summe der Rückzahlungsraten ist kleiner als der Kreditbetrag ! - Abbrechen ?", MsgBoxStyle.YesNo, "Abbrechen")
                     If hii = MsgBoxResult.Yes Then
-                        ' After neu() the check does not exit, so datenok is still set to True
-                        ' below.
+                        ' After neu() the check exits, so datenok stays False.
                         neu()
+                        Exit Sub
                     End If
 
                 ElseIf hi7 <= 0.7 * RDarlehensbetrag.Value Then
