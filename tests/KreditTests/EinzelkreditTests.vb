@@ -94,4 +94,67 @@ Public Class EinzelkreditTests
         Assert.True(erstattung > 0)
         Assert.Equal(betrag(0) - erstattung, betrag(1), 6)
     End Sub
+
+    ' Paid out in two parts, the second after the first payment date: the Hinweis proposes the
+    ' first payment date after the last payout on the entered day (29.02. gives 28.02. in a year
+    ' without it), and Ja takes it over.
+    <Theory>
+    <InlineData("29.02.2024", "01.03.2025", "28.03.2025")>
+    <InlineData("31.01.2024", "15.07.2024", "31.07.2024")>
+    Public Sub Teilauszahlung_verschiebt_die_erste_Zahlung(ByVal zahlung As String, ByVal auszahlung As String, ByVal vorschlag As String)
+        Dim datum As Object = Nothing, meldungen As New List(Of String)
+        AufUI(Sub()
+                  Dim f As New dorvoRix.Form1
+                  f.Show()
+                  Application.DoEvents()
+                  Feld(f, "Kreditdatum").Value = #1/15/2024#
+                  For Each d In {"Zahlungsdatum", "Tilgungsdatum", "Zinsdatum"}
+                      Feld(f, d).Value = CDate(zahlung)
+                  Next
+                  Feld(f, "Tzins").Value = 2
+                  Dim a As C1FlexGrid = Feld(f, "fgAusz")
+                  a(1, 1) = "15.01.2024"
+                  a(1, 2) = "50000"
+                  a(2, 1) = auszahlung
+                  a(2, 2) = "50000"
+                  MitDialogen(Sub() Feld(f, "Berechnen").PerformClick(),
+                              Sub(d)
+                                  If TypeOf d Is dorvoRix.BerechnenButton Then
+                                      Feld(d, "OK_Button").PerformClick()
+                                  ElseIf TypeOf d Is dorvoRix.Hinweis_Tilgungsaussetzung Then
+                                      Feld(d, "Button1").PerformClick()
+                                  Else
+                                      meldungen.Add(Meldungstext(d))
+                                      d.Controls.OfType(Of Button)().First().PerformClick()
+                                  End If
+                              End Sub)
+                  datum = Feld(f, "Zahlungsdatum").Value
+                  f.Close()
+              End Sub)
+        Assert.DoesNotContain(meldungen, Function(m) m.StartsWith("Fehler"))
+        Assert.Equal(CDate(vorschlag), datum)
+    End Sub
+
+    ' Closing the Berechnen dialog by its title bar cancels, as Abbrechen does.
+    <Fact>
+    Public Sub Berechnen_Dialog_schließen_rechnet_nicht()
+        Dim leer As Boolean
+        AufUI(Sub()
+                  Dim f As New dorvoRix.Form1
+                  f.Show()
+                  Application.DoEvents()
+                  MitDialogen(Sub() Feld(f, "Berechnen").PerformClick(),
+                              Sub(d)
+                                  If TypeOf d Is dorvoRix.BerechnenButton Then
+                                      d.Close()
+                                  Else
+                                      d.Controls.OfType(Of Button)().First().PerformClick()
+                                  End If
+                              End Sub)
+                  Dim fg As C1FlexGrid = Feld(f, "fg")
+                  leer = fg.Rows.Count < 2 OrElse CStr(fg(1, 2)) = ""
+                  f.Close()
+              End Sub)
+        Assert.True(leer)
+    End Sub
 End Class

@@ -94,6 +94,35 @@ Public Class RatenkreditTests
               End Sub)
     End Sub
 
+    ' Closing the Berechnen dialog by its title bar cancels, as Abbrechen does.
+    <Fact>
+    Public Sub Berechnen_Dialog_schließen_rechnet_nicht()
+        AufUI(Sub()
+                  Dim f = Neu()
+                  Feld(f, "RAuszDatum").Value = #1/15/2027#
+                  Feld(f, "RRatbeginndatum").Value = #2/15/2027#
+                  Feld(f, "RAnzahl").Value = 24
+                  MitDialogen(Sub() Feld(f, "Berechnen").PerformClick(),
+                              Sub(d)
+                                  If TypeOf d Is dLL_Ratenkredit.BerechnenButton Then d.Close() Else Antworten(d)
+                              End Sub)
+                  Dim fg As C1FlexGrid = Feld(f, "fg")
+                  Assert.True(fg.Rows.Count < 2 OrElse CStr(fg(1, 6)) = "")
+                  f.Close()
+              End Sub)
+    End Sub
+
+    ' Rates that repay 90 % of the loan: Ja to "Abbrechen ?" empties the inputs and computes nothing.
+    <Fact>
+    Public Sub Ja_zum_Abbrechen_bei_zu_kleinen_Raten_rechnet_nicht()
+        AufUI(Sub()
+                  Dim f = Berechnet(Sub(x) GegebeneRaten(x, 3750))
+                  Assert.False(Feld(f, "datenok"))
+                  Assert.Equal(0.0, CDbl(Feld(f, "RDarlehensbetrag").Value))
+                  f.Close()
+              End Sub)
+    End Sub
+
     ' Rates that only repay the payout and 2.000 € Bearbeitungskosten bear no interest; the
     ' Zins-Verteilung then spreads the costs in equal parts.
     <Fact>
