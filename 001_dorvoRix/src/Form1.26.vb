@@ -43,17 +43,15 @@ Partial Public Class Form1
                         fg.Select(0, 0, 0, 0)
                         Me.Cursor = Cursors.WaitCursor
 
-                        Dim i, j, rowcount, colcount As Integer
+                        Dim i, j, spaltenzahl, seitewechsel As Integer
 
-                        ' Despite the names, colcount holds the 40-row interval and rowcount holds
-                        ' the column count.
-                        colcount = 40
-                        rowcount = fg.Cols.Count
+                        seitewechsel = 40
+                        spaltenzahl = fg.Cols.Count
                         ' Scrollable rows whose index is a multiple of 40 (40, 80, 120 …) get "*"
                         ' as the page-break mark. All other scrollable rows get Nothing, so any
                         ' UserData stored there before is lost. Fixed rows keep their UserData.
                         For i = fg.Rows.Fixed To fg.Rows.Count - 1
-                            fg.Rows(i).UserData = IIf(i Mod colcount = 0, "*", Nothing)
+                            fg.Rows(i).UserData = IIf(i Mod seitewechsel = 0, "*", Nothing)
                         Next i
 
                         ' j Mod Cols.Count is zero only for j = 0, and the loop starts at
@@ -61,7 +59,7 @@ Partial Public Class Form1
                         ' columns. With 1 fixed column and 6 columns, j runs 1 to 5 and no column
                         ' is marked. Every scanned column's UserData is overwritten.
                         For j = fg.Cols.Fixed To fg.Cols.Count - 1
-                            fg.Cols(j).UserData = IIf(j Mod rowcount = 0, "*", Nothing)
+                            fg.Cols(j).UserData = IIf(j Mod spaltenzahl = 0, "*", Nothing)
                         Next j
 
                         Dim pdf_Export As FlexPdfCreator = New FlexPdfCreator(fg, Kopfzeile, Fußzeile, True)
@@ -73,16 +71,16 @@ Partial Public Class Form1
                         fgV.Select(0, 0, 0, 0)
                         Me.Cursor = Cursors.WaitCursor
 
-                        Dim i, j, rowcount, colcount As Integer
+                        Dim i, j, spaltenzahl, seitewechsel As Integer
 
-                        colcount = 40
-                        rowcount = fgV.Cols.Count
+                        seitewechsel = 40
+                        spaltenzahl = fgV.Cols.Count
                         For i = fgV.Rows.Fixed To fgV.Rows.Count - 1
-                            fgV.Rows(i).UserData = IIf(i Mod colcount = 0, "*", Nothing)
+                            fgV.Rows(i).UserData = IIf(i Mod seitewechsel = 0, "*", Nothing)
                         Next i
 
                         For j = fgV.Cols.Fixed To fgV.Cols.Count - 1
-                            fgV.Cols(j).UserData = IIf(j Mod rowcount = 0, "*", Nothing)
+                            fgV.Cols(j).UserData = IIf(j Mod spaltenzahl = 0, "*", Nothing)
                         Next j
 
                         Dim pdf_Export As FlexPdfCreator = New FlexPdfCreator(fgV, Kopfzeile, Fußzeile, True)
@@ -94,16 +92,16 @@ Partial Public Class Form1
                         fgDis.Select(0, 0, 0, 0)
                         Me.Cursor = Cursors.WaitCursor
 
-                        Dim i, j, rowcount, colcount As Integer
+                        Dim i, j, spaltenzahl, seitewechsel As Integer
 
-                        colcount = 40
-                        rowcount = fgDis.Cols.Count
+                        seitewechsel = 40
+                        spaltenzahl = fgDis.Cols.Count
                         For i = fgDis.Rows.Fixed To fgDis.Rows.Count - 1
-                            fgDis.Rows(i).UserData = IIf(i Mod colcount = 0, "*", Nothing)
+                            fgDis.Rows(i).UserData = IIf(i Mod seitewechsel = 0, "*", Nothing)
                         Next i
 
                         For j = fgDis.Cols.Fixed To fgDis.Cols.Count - 1
-                            fgDis.Cols(j).UserData = IIf(j Mod rowcount = 0, "*", Nothing)
+                            fgDis.Cols(j).UserData = IIf(j Mod spaltenzahl = 0, "*", Nothing)
                         Next j
 
                         Dim pdf_Export As FlexPdfCreator = New FlexPdfCreator(fgDis, Kopfzeile, Fußzeile, True)
@@ -115,16 +113,16 @@ Partial Public Class Form1
                         fgRAP.Select(0, 0, 0, 0)
                         Me.Cursor = Cursors.WaitCursor
 
-                        Dim i, j, rowcount, colcount As Integer
+                        Dim i, j, spaltenzahl, seitewechsel As Integer
 
-                        colcount = 40
-                        rowcount = fgRAP.Cols.Count
+                        seitewechsel = 40
+                        spaltenzahl = fgRAP.Cols.Count
                         For i = fgRAP.Rows.Fixed To fgRAP.Rows.Count - 1
-                            fgRAP.Rows(i).UserData = IIf(i Mod colcount = 0, "*", Nothing)
+                            fgRAP.Rows(i).UserData = IIf(i Mod seitewechsel = 0, "*", Nothing)
                         Next i
 
                         For j = fgRAP.Cols.Fixed To fgRAP.Cols.Count - 1
-                            fgRAP.Cols(j).UserData = IIf(j Mod rowcount = 0, "*", Nothing)
+                            fgRAP.Cols(j).UserData = IIf(j Mod spaltenzahl = 0, "*", Nothing)
                         Next j
 
                         Dim pdf_Export As FlexPdfCreator = New FlexPdfCreator(fgRAP, Kopfzeile, Fußzeile, True)
@@ -136,16 +134,16 @@ Partial Public Class Form1
                         fgEfftableau.Select(0, 0, 0, 0)
                         Me.Cursor = Cursors.WaitCursor
 
-                        Dim i, j, rowcount, colcount As Integer
+                        Dim i, j, spaltenzahl, seitewechsel As Integer
 
-                        colcount = 40
-                        rowcount = fgEfftableau.Cols.Count
+                        seitewechsel = 40
+                        spaltenzahl = fgEfftableau.Cols.Count
                         For i = fgEfftableau.Rows.Fixed To fgEfftableau.Rows.Count - 1
-                            fgEfftableau.Rows(i).UserData = IIf(i Mod colcount = 0, "*", Nothing)
+                            fgEfftableau.Rows(i).UserData = IIf(i Mod seitewechsel = 0, "*", Nothing)
                         Next i
 
                         For j = fgEfftableau.Cols.Fixed To fgEfftableau.Cols.Count - 1
-                            fgEfftableau.Cols(j).UserData = IIf(j Mod rowcount = 0, "*", Nothing)
+                            fgEfftableau.Cols(j).UserData = IIf(j Mod spaltenzahl = 0, "*", Nothing)
                         Next j
 
                         ' Indices 6 and 7 are the only branches that pass False and call Save(0);
@@ -159,16 +157,16 @@ Partial Public Class Form1
                         fgBarwerttableau.Select(0, 0, 0, 0)
                         Me.Cursor = Cursors.WaitCursor
 
-                        Dim i, j, rowcount, colcount As Integer
+                        Dim i, j, spaltenzahl, seitewechsel As Integer
 
-                        colcount = 40
-                        rowcount = fgBarwerttableau.Cols.Count
+                        seitewechsel = 40
+                        spaltenzahl = fgBarwerttableau.Cols.Count
                         For i = fgBarwerttableau.Rows.Fixed To fgBarwerttableau.Rows.Count - 1
-                            fgBarwerttableau.Rows(i).UserData = IIf(i Mod colcount = 0, "*", Nothing)
+                            fgBarwerttableau.Rows(i).UserData = IIf(i Mod seitewechsel = 0, "*", Nothing)
                         Next i
 
                         For j = fgBarwerttableau.Cols.Fixed To fgBarwerttableau.Cols.Count - 1
-                            fgBarwerttableau.Cols(j).UserData = IIf(j Mod rowcount = 0, "*", Nothing)
+                            fgBarwerttableau.Cols(j).UserData = IIf(j Mod spaltenzahl = 0, "*", Nothing)
                         Next j
 
                         Dim pdf_Export As FlexPdfCreator = New FlexPdfCreator(fgBarwerttableau, Kopfzeile, Fußzeile, False)
@@ -180,16 +178,16 @@ Partial Public Class Form1
                         fgS.Select(0, 0, 0, 0)
                         Me.Cursor = Cursors.WaitCursor
 
-                        Dim i, j, rowcount, colcount As Integer
+                        Dim i, j, spaltenzahl, seitewechsel As Integer
 
-                        colcount = 40
-                        rowcount = fgS.Cols.Count
+                        seitewechsel = 40
+                        spaltenzahl = fgS.Cols.Count
                         For i = fgS.Rows.Fixed To fgS.Rows.Count - 1
-                            fgS.Rows(i).UserData = IIf(i Mod colcount = 0, "*", Nothing)
+                            fgS.Rows(i).UserData = IIf(i Mod seitewechsel = 0, "*", Nothing)
                         Next i
 
                         For j = fgS.Cols.Fixed To fgS.Cols.Count - 1
-                            fgS.Cols(j).UserData = IIf(j Mod rowcount = 0, "*", Nothing)
+                            fgS.Cols(j).UserData = IIf(j Mod spaltenzahl = 0, "*", Nothing)
                         Next j
 
                         Dim pdf_Export As FlexPdfCreator = New FlexPdfCreator(fgS, Kopfzeile, Fußzeile, True)
@@ -201,16 +199,16 @@ Partial Public Class Form1
                         fgSt.Select(0, 0, 0, 0)
                         Me.Cursor = Cursors.WaitCursor
 
-                        Dim i, j, rowcount, colcount As Integer
+                        Dim i, j, spaltenzahl, seitewechsel As Integer
 
-                        colcount = 40
-                        rowcount = fgSt.Cols.Count
+                        seitewechsel = 40
+                        spaltenzahl = fgSt.Cols.Count
                         For i = fgSt.Rows.Fixed To fgSt.Rows.Count - 1
-                            fgSt.Rows(i).UserData = IIf(i Mod colcount = 0, "*", Nothing)
+                            fgSt.Rows(i).UserData = IIf(i Mod seitewechsel = 0, "*", Nothing)
                         Next i
 
                         For j = fgSt.Cols.Fixed To fgSt.Cols.Count - 1
-                            fgSt.Cols(j).UserData = IIf(j Mod rowcount = 0, "*", Nothing)
+                            fgSt.Cols(j).UserData = IIf(j Mod spaltenzahl = 0, "*", Nothing)
                         Next j
 
                         Dim pdf_Export As FlexPdfCreator = New FlexPdfCreator(fgSt, Kopfzeile, Fußzeile, True)
@@ -222,16 +220,16 @@ Partial Public Class Form1
                         fgD.Select(0, 0, 0, 0)
                         Me.Cursor = Cursors.WaitCursor
 
-                        Dim i, j, rowcount, colcount As Integer
+                        Dim i, j, spaltenzahl, seitewechsel As Integer
 
-                        colcount = 40
-                        rowcount = fgD.Cols.Count
+                        seitewechsel = 40
+                        spaltenzahl = fgD.Cols.Count
                         For i = fgD.Rows.Fixed To fgD.Rows.Count - 1
-                            fgD.Rows(i).UserData = IIf(i Mod colcount = 0, "*", Nothing)
+                            fgD.Rows(i).UserData = IIf(i Mod seitewechsel = 0, "*", Nothing)
                         Next i
 
                         For j = fgD.Cols.Fixed To fgD.Cols.Count - 1
-                            fgD.Cols(j).UserData = IIf(j Mod rowcount = 0, "*", Nothing)
+                            fgD.Cols(j).UserData = IIf(j Mod spaltenzahl = 0, "*", Nothing)
                         Next j
 
                         Dim pdf_Export As FlexPdfCreator = New FlexPdfCreator(fgD, Kopfzeile, Fußzeile, True)
