@@ -238,7 +238,7 @@ Partial Public Class Form1
             fgSt.Cols(12).Width = 100
             fgSt.Cols(13).Width = 100
 
-            fgSt.Font = New System.Drawing.Font("Arial", 8, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+            fgSt.Font = New System.Drawing.Font("Arial", 8, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, 0)
 
             Dim r As C1.Win.C1FlexGrid.CellRange = fgSt.GetCellRange(0, 0, 1, fgSt.Cols.Count - 1)
             r.Style = fgSt.Styles("Ausrichtung") 'Überschriften zentrieren

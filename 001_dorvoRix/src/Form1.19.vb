@@ -61,9 +61,9 @@ Partial Public Class Form1
     Public Sub fgAusz_Keydown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles fgAusz.KeyDown
         Dim zeile As Integer
         Dim spalte As Integer
-        ' Key code 46 is Keys.Delete. The cursor position is saved because the selection change
-        ' and the sort below move it, and it is restored afterwards.
-        If e.KeyCode = 46 Then      'löschen wenn Delete-Button
+        ' The cursor position is saved because the selection change and the sort below move it,
+        ' and it is restored afterwards.
+        If e.KeyCode = Keys.Delete Then      'löschen wenn Delete-Button
             zeile = fgAusz.Row
             spalte = fgAusz.Col
             ' Moves the selection away from the row before it is cleared and re-sorted.
@@ -179,7 +179,7 @@ Partial Public Class Form1
     End Sub
 
     Public Sub fgWZins_Keydown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles fgWZins.KeyDown
-        If e.KeyCode = 46 Then    'löschen wenn Delete-Button
+        If e.KeyCode = Keys.Delete Then    'löschen wenn Delete-Button
             ' Delete clears only column 2, matching the one column that accepts typing.
             For i = 2 To 2
                 fgWZins(fgWZins.Row, i) = ""
@@ -257,7 +257,7 @@ Partial Public Class Form1
         Next
     End Sub
     Public Sub fgSteu_Keydown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles fgSteu.KeyDown
-        If e.KeyCode = 46 Then      'löschen wenn Delete-Button
+        If e.KeyCode = Keys.Delete Then      'löschen wenn Delete-Button
             Dim zeile As Integer
             Dim spalte As Integer
             zeile = fgSteu.Row

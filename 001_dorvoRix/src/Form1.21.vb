@@ -213,7 +213,7 @@ Partial Public Class Form1
                 End If
             Next
             fgD.Font = New System.Drawing.Font("Arial", 8, _
-                 FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+                 FontStyle.Regular, GraphicsUnit.Point, 0)
             ' Hides every column. Only the listed Knotenindex ranges show some again; otherwise
             ' the grid stays fully hidden.
             For i = 0 To fgD.Cols.Count - 1

@@ -28,7 +28,7 @@ Partial Public Class Form1
             fgD(0, 9) = "Tilgung"
             fgD(0, 10) = "Restschuld"
 
-            fgD.Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+            fgD.Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point, 0)
 
             ' Width 0 hides a column. Columns 0, 2, 3 and any past 10 stay hidden.
             For i = 0 To fgD.Cols.Count - 1

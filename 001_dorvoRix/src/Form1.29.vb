@@ -55,7 +55,7 @@ Partial Public Class Form1
 
         runden(Barwert, 2)
 
-        fgBarwerttableau.Font = New System.Drawing.Font("Arial", CType(8, Single), System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        fgBarwerttableau.Font = New System.Drawing.Font("Arial", 8, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, 0)
         ' An X of 15000 places the other grids outside the visible area instead of hiding them.
         fg.Location = New System.Drawing.Point(15000, 0)
         fgD.Location = New System.Drawing.Point(15000, 0)

@@ -43,7 +43,7 @@ Partial Public Class Form1
                     fgRAP.Location() = New Point(15000, 0)
                     fgEfftableau.Location() = New Point(15000, 0)
                     fgBarwerttableau.Location() = New Point(15000, 0)
-                    fg.Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+                    fg.Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point, 0)
                     ' Every column starts at width 0, so only the columns widened below are
                     ' visible.
                     For i = 0 To fg.Cols.Count - 1
@@ -83,7 +83,7 @@ Partial Public Class Form1
                     ' off after the loop.
                     fgS.Rows.Count = fg.Rows.Count
                     fgS.Cols.Count = 10
-                    fgS.Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+                    fgS.Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point, 0)
                     fgS.Rows(0).TextAlign = TextAlignEnum.CenterCenter
                     fgS(0, 1) = "Datum"
                     fgS(0, 2) = "Beschreibung"
@@ -145,7 +145,7 @@ Partial Public Class Form1
                     fgEfftableau.Location() = New Point(15000, 0)
                     fgBarwerttableau.Location() = New Point(15000, 0)
 
-                    fg.Font = New Font("Arial", 6.75, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+                    fg.Font = New Font("Arial", 6.75, FontStyle.Regular, GraphicsUnit.Point, 0)
                     For i = 0 To fg.Cols.Count - 1
                         fg.Cols(i).Width = fg.Cols(i).Width
                     Next
@@ -192,7 +192,7 @@ Partial Public Class Form1
                     Jahresweise()
                 Case 4
 
-                    fgEfftableau.Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+                    fgEfftableau.Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point, 0)
                     fgEfftableau.Location() = New Point(6, 25)
                     fg.Location() = New Point(15000, 0)
                     fgS.Location() = New Point(15000, 0)
@@ -204,7 +204,7 @@ Partial Public Class Form1
                 Case 5
                     ' The present-value calculation runs before its grid is brought into view.
                     Barwertberechnung()
-                    fgBarwerttableau.Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+                    fgBarwerttableau.Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point, 0)
                     fgBarwerttableau.Location() = New Point(6, 25)
                     fg.Location() = New Point(15000, 0)
                     fgS.Location() = New Point(15000, 0)

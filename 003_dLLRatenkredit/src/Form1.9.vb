@@ -31,7 +31,7 @@ Partial Public Class Form1
             fgD(0, 8) = "Zinsen"
             fgD(0, 9) = "Tilgung"
             fgD(0, 10) = "Restschuld"
-            fgD.Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+            fgD.Font = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point, 0)
             ' All columns are hidden first, so only column 1 and columns 4 to 10 become visible
             ' below.
             For i = 0 To fgD.Cols.Count - 1

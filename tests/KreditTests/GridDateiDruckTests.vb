@@ -182,8 +182,8 @@ Public Class GridDateiDruckTests
 
     ' The computed schedule (10 % Tilgung: about a dozen pages) in the preview: every page is in
     ' landscape and holds rows of the table, text above its header row (the page header) and text
-    ' below its last row (the footer). The toolbar's drucken() first builds ÜbSchrift, still a
-    ' stub of issue 5, so the preview is the form's own VorschauTilgungsplan.
+    ' below its last row (the footer). The preview opens through the form's own
+    ' VorschauTilgungsplan.
     <Fact>
     Public Sub Vorschau_des_Tilgungsplans_zeigt_alle_Seiten_mit_Kopf_und_Fuß()
         Dim seiten As New List(Of String)
