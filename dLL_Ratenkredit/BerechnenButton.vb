@@ -9,7 +9,7 @@ Public Class BerechnenButton
     ''' </summary>
     Private datok As Boolean = False
     ' True while a button closes the form with its own result.
-    Private gewaehlt As Boolean = False
+    Private gewählt As Boolean = False
 
     Private Sub Berechnen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Cursor = Cursors.Default
@@ -144,8 +144,8 @@ Public Class BerechnenButton
     End Sub
 
     Private Sub BerechnenButton_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If Not gewaehlt Then BerechnenAktion = 0
-        gewaehlt = False
+        If Not gewählt Then BerechnenAktion = 0
+        gewählt = False
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
@@ -154,14 +154,14 @@ Public Class BerechnenButton
         ' already checked raise no CheckedChanged.
         Aktion()
         If datok = True Then
-            gewaehlt = True
+            gewählt = True
             Me.Close()
         End If
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         BerechnenAktion = -1
-        gewaehlt = True
+        gewählt = True
         Me.Close()
     End Sub
 
@@ -176,7 +176,7 @@ Public Class BerechnenButton
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs)
         BerechnenAktion = -2
-        gewaehlt = True
+        gewählt = True
         Me.Close()
     End Sub
 End Class

@@ -14,7 +14,7 @@ Imports C1.Win.C1Input
 Public Class BerechnenButton
     Public datok As Boolean
     ' True while a button closes the form with its own result.
-    Private gewaehlt As Boolean = False
+    Private gewählt As Boolean = False
     Private Sub Berechnen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         datok = False
 
@@ -228,8 +228,8 @@ Public Class BerechnenButton
     ''' Closing by the title bar gives 0, as Abbrechen does.
     ''' </summary>
     Private Sub BerechnenButton_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If Not gewaehlt Then BerechnenAktion = 0
-        gewaehlt = False
+        If Not gewählt Then BerechnenAktion = 0
+        gewählt = False
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
@@ -238,7 +238,7 @@ Public Class BerechnenButton
         ' Closes only when Aktion ran to the end, so a rejected accrual date keeps the dialog
         ' open.
         If datok = True Then
-            gewaehlt = True
+            gewählt = True
             Me.Close()
         End If
     End Sub
@@ -247,7 +247,7 @@ Public Class BerechnenButton
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         BerechnenAktion = -1
-        gewaehlt = True
+        gewählt = True
         Me.Close()
     End Sub
     ''' <summary>
@@ -267,7 +267,7 @@ Public Class BerechnenButton
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         BerechnenAktion = -2
-        gewaehlt = True
+        gewählt = True
         Me.Close()
     End Sub
 

@@ -254,61 +254,61 @@ Partial Public Class Form1
     Private Sub ErgebnisToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ErgebnisToolStripMenuItem1.Click
         Try
             Using dlg As New ÜbSchrift
-            With dlg
-                Dim k As Integer
-                Dim zeile As String
-                Dim schrift_winkel As Integer
+                With dlg
+                    Dim k As Integer
+                    Dim zeile As String
+                    Dim schrift_winkel As Integer
 
-                Ergebnis_Voreinstellung()
-                zeile = Dateiname                                       'Excel&Schriftgröße alle Zeilen 
-                ' Fußzeile and Kopfzeile are shared with the PDF export, which passes them to
-                ' FlexPdfCreator, so they are rebuilt from empty on every call.
-                Fußzeile = ""
-                ' Rows 14, 15, 13 and 16 in column 1 of fgVW decide which parts go into the
-                ' footer. The appended text comes from rows 2 and 11 for user and company, and
-                ' from row 16 itself for the comment.
-                If Convert.ToString(fgVW(14, 1)) <> "" Then             'Pfad und Dateiname ausschreiben
-                    Fußzeile = ("&L" & zeile)
-                End If
-                If Convert.ToString(fgVW(15, 1)) <> "" Then             'Anwender 
-                    Fußzeile = Fußzeile + vbCr + fgVW(2, 1)
-                End If
-                If Convert.ToString(fgVW(13, 1)) <> "" Then             ' Firma
-                    Fußzeile = Fußzeile + " - " + fgVW(11, 1)
-                End If
-                If Convert.ToString(fgVW(16, 1)) <> "" Then             ' Kommentar
-                    Fußzeile = Fußzeile + vbCr + fgVW(16, 1)
-                End If
-                ' Excel header/footer codes: &L and &R start the left and right section, &D
-                ' inserts the print date, &P the page number and &N the page count, so the right
-                ' side reads e.g. "Seite: 2/5".
-                Fußzeile = Fußzeile & vbCr & "&D" & "&R" & "Seite: " & "&P" & "/" & "&N"
-                Extra_Headline = ""
-                Kopfzeile = ""
-                ' The headline dialog opens only when fgVW(23, 1) is "1". Otherwise Kopfzeile
-                ' holds only the line built below.
-                If fgVW(23, 1) = "1" Then                     'Header EXCEL
-                    .ShowDialog()
-                    If Not .Plus_Headline.Text = "" Then
-                        Extra_Headline = .Plus_Headline.Text
+                    Ergebnis_Voreinstellung()
+                    zeile = Dateiname                                       'Excel&Schriftgröße alle Zeilen 
+                    ' Fußzeile and Kopfzeile are shared with the PDF export, which passes them to
+                    ' FlexPdfCreator, so they are rebuilt from empty on every call.
+                    Fußzeile = ""
+                    ' Rows 14, 15, 13 and 16 in column 1 of fgVW decide which parts go into the
+                    ' footer. The appended text comes from rows 2 and 11 for user and company, and
+                    ' from row 16 itself for the comment.
+                    If Convert.ToString(fgVW(14, 1)) <> "" Then             'Pfad und Dateiname ausschreiben
+                        Fußzeile = ("&L" & zeile)
                     End If
-                    If Not Trim(Extra_Headline) = "" Then
-                        Kopfzeile = "&L" & (Extra_Headline)
+                    If Convert.ToString(fgVW(15, 1)) <> "" Then             'Anwender 
+                        Fußzeile = Fußzeile + vbCr + fgVW(2, 1)
                     End If
-                End If
+                    If Convert.ToString(fgVW(13, 1)) <> "" Then             ' Firma
+                        Fußzeile = Fußzeile + " - " + fgVW(11, 1)
+                    End If
+                    If Convert.ToString(fgVW(16, 1)) <> "" Then             ' Kommentar
+                        Fußzeile = Fußzeile + vbCr + fgVW(16, 1)
+                    End If
+                    ' Excel header/footer codes: &L and &R start the left and right section, &D
+                    ' inserts the print date, &P the page number and &N the page count, so the right
+                    ' side reads e.g. "Seite: 2/5".
+                    Fußzeile = Fußzeile & vbCr & "&D" & "&R" & "Seite: " & "&P" & "/" & "&N"
+                    Extra_Headline = ""
+                    Kopfzeile = ""
+                    ' The headline dialog opens only when fgVW(23, 1) is "1". Otherwise Kopfzeile
+                    ' holds only the line built below.
+                    If fgVW(23, 1) = "1" Then                     'Header EXCEL
+                        .ShowDialog()
+                        If Not .Plus_Headline.Text = "" Then
+                            Extra_Headline = .Plus_Headline.Text
+                        End If
+                        If Not Trim(Extra_Headline) = "" Then
+                            Kopfzeile = "&L" & (Extra_Headline)
+                        End If
+                    End If
 
-                ' Without an extra headline this gives "&L", a line break, then the selection and
-                ' name, so the first header line is empty. With one, "&L" appears twice at the
-                ' start.
-                Kopfzeile = "&L" & Kopfzeile & vbCr & combo1.Text & " " & Bezeichnung.Text
-                Try
-                    With fgErgebnisKurz
-                        Excel_Export(fgErgebnisKurz, Excel_Speicherort, False)
-                    End With
-                Finally
-                    Ergebnis_Nacheinstellung()
-                End Try
-            End With
+                    ' Without an extra headline this gives "&L", a line break, then the selection and
+                    ' name, so the first header line is empty. With one, "&L" appears twice at the
+                    ' start.
+                    Kopfzeile = "&L" & Kopfzeile & vbCr & combo1.Text & " " & Bezeichnung.Text
+                    Try
+                        With fgErgebnisKurz
+                            Excel_Export(fgErgebnisKurz, Excel_Speicherort, False)
+                        End With
+                    Finally
+                        Ergebnis_Nacheinstellung()
+                    End Try
+                End With
             End Using
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
