@@ -37,8 +37,6 @@ Partial Public Class Form1
 
             Next
 
-            fgD.Rows(0).TextAlign = TextAlignEnum.CenterCenter
-
             fgD.Cols(1).Width = 80
             fgD.Cols(2).Width = 0
             fgD.Cols(3).Width = 0

@@ -219,7 +219,6 @@ Partial Public Class Form1
             For i = 0 To fgD.Cols.Count - 1
                 fgD.Cols(i).Width = 0
             Next
-            fgD.Rows(0).TextAlign = TextAlignEnum.CenterCenter
             If Knotenindex < 5 Or (Knotenindex >= 15 And Knotenindex <= 19) Then
                 fgD.Cols(2).Width = 80
                 fgD.Cols(5).Width = 80
