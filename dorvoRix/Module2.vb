@@ -275,7 +275,7 @@ Partial Public Module Module2
 
     ''' <summary>
     ''' Same as KreditZahlungsreihe, but the step count comes from the string ant. The series ends
-    ''' only through the Enddatum check.
+    ''' at a valid Enddatum, otherwise after anzahl * Stufen rows.
     ''' </summary>
     Public Sub LVZahlungsreihe(ByRef fg As C1.Win.C1FlexGrid.C1FlexGrid, ByVal DAtum1 As System.DateTime, ByVal Betrag As Single, ByVal Beschreibung As String, ByVal ant As String, ByVal abstand As Integer, ByVal einheit As Integer, _
     ByVal Stufen As Integer, ByVal Dynbetrag As Single, ByVal Dynprozent As Single, ByVal maxbetrag As Single, ByVal minbetrag As Single, ByVal Enddatum As String, ByVal ultimo As Byte, ByVal Tilgungsaussetzung As Boolean, ByVal startzeile As Integer, ByVal Kennung As Integer)
@@ -403,13 +403,17 @@ Partial Public Module Module2
             fg.Item(lzeile + startzeile, 4) = Beschreibung
             fg.Item(lzeile + startzeile, 3) = Kennung
             fg.Item(lzeile + startzeile, 5) = Betrag
+            If IsDate(Enddatum) = False And lzeile >= anzahl * Stufen Then
+                fg.Rows.Count = lzeile + startzeile + 1
+                Exit Sub
+            End If
         Loop
 
     End Sub
 
     ''' <summary>
-    ''' Same as LVZahlungsreihe, but it also stops after anzahl * Stufen rows when Enddatum does not
-    ''' end the series first.
+    ''' Same as LVZahlungsreihe, but it stops after anzahl * Stufen rows even with a valid Enddatum
+    ''' when Enddatum does not end the series first.
     ''' </summary>
     Public Sub LVSonderZahlungsreihe(ByRef fg As C1.Win.C1FlexGrid.C1FlexGrid, ByVal DAtum1 As System.DateTime, ByVal Betrag As Single, ByVal Beschreibung As String, ByVal ant As String, ByVal abstand As Integer, ByVal einheit As Integer, _
     ByVal Stufen As Integer, ByVal Dynbetrag As Single, ByVal Dynprozent As Single, ByVal maxbetrag As Single, ByVal minbetrag As Single, ByVal Enddatum As String, ByVal ultimo As Byte, ByVal Tilgungsaussetzung As Boolean, ByVal startzeile As Integer, ByVal Kennung As Integer)

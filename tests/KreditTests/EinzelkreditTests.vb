@@ -157,4 +157,16 @@ Public Class EinzelkreditTests
               End Sub)
         Assert.True(leer)
     End Sub
+
+    ' A payment series without an end date ends after ant * Stufen rows (12 rates of 100 €, then
+    ' 12 raised by 10 €), not only when its dates run past the calendar.
+    <Fact>
+    Public Sub Zahlungsreihe_ohne_Enddatum_endet_nach_allen_Stufen()
+        Dim fg As New C1FlexGrid
+        fg.Cols.Count = 6
+        dorvoRix.Module2.LVZahlungsreihe(fg, #1/15/2027#, 100, "Rate", "12", 1, 1, 2, 10, 0, 1000000, -1000000, "", 0, False, 1, 2)
+        Assert.Equal(25, fg.Rows.Count)
+        Assert.Equal(#12/15/2028#, CDate(fg(24, 2)))
+        Assert.Equal({100.0, 110.0, 110.0}, {CDbl(fg(12, 5)), CDbl(fg(13, 5)), CDbl(fg(24, 5))})
+    End Sub
 End Class
