@@ -87,7 +87,6 @@ Partial Public Class Form1
     '...........................................................................................................
     Private Sub speichernunter()
         Try
-            Dim geändert As Boolean = datenänderung
             Eingabedaten()
             SaveFileDialog1.Filter = "(*.RAK)|*.RAK"
             ' Cancelling leaves Dateiname and the title unchanged.
@@ -96,13 +95,12 @@ Partial Public Class Form1
                 ' machine's ANSI code page, so a file read on a machine with another code page may
                 ' show different characters.
                 EG.SaveGrid(SaveFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                datenänderung = False
                 Dateiname = SaveFileDialog1.FileName
                 ' This keeps the open dialog on the saved file, so a later öffnen reloads this
                 ' file.
                 OpenFileDialog1.FileName = Dateiname
                 Me.Text = "Ratenkredit" & Programmname & "     " & Dateiname
-            Else
-                datenänderung = geändert
             End If
         Catch
             TTs.Text = fehlertext
@@ -117,6 +115,7 @@ Partial Public Class Form1
                 Eingabedaten()
                 SaveFileDialog1.FileName = Dateiname
                 EG.SaveGrid(SaveFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                datenänderung = False
             Else : SaveFileDialog1.FileName = ""
                 speichernunter()
             End If
@@ -272,7 +271,6 @@ Partial Public Class Form1
             EG(KNr + 87, 2) = Bearbeitungssatz.Value
             EG(KNr + 88, 2) = Rate.Value
             EG(KNr + 89, 2) = Laufmona.Value
-            datenänderung = False
         Catch
             TTs.Text = fehlertext
         End Try

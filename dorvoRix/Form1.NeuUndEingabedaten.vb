@@ -18,6 +18,7 @@ Partial Public Class Form1
                 ' Saves as comma-separated text in the system ANSI code page (Encoding.Default),
                 ' using the cell text as displayed rather than the raw values.
                 EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.TextComma, FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                datenänderung = False
             Else
                 SaveFileDialog1.FileName = ""
                 speichernunter()
@@ -346,10 +347,6 @@ Partial Public Class Form1
             EG(337, 2) = Dis_Monate.Value
             EG(338, 2) = Dis_Datum.Value
             EG(339, 2) = ComboW.SelectedIndex
-
-            ' Capturing the inputs marks the data as unchanged, even though the file itself is
-            ' written later by the caller.
-            datenänderung = False
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try

@@ -273,7 +273,6 @@ Partial Public Class Form1
     Private Sub speichernunter()
         Try
             ' Runs before SaveGrid so that EG is written after Eingabedaten() has run.
-            Dim geändert As Boolean = datenänderung
             Eingabedaten()
             ' An existing file name pre-fills the dialog. The filter is set only when no name
             ' exists yet.
@@ -286,13 +285,12 @@ Partial Public Class Form1
                 ' The format, flags and encoding match the LoadGrid call in öffnen, so the saved
                 ' file can be read back there.
                 EG.SaveGrid(SaveFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed, System.Text.Encoding.Default)
+                datenänderung = False
                 Dateiname = SaveFileDialog1.FileName
                 ' Keeps the open dialog pointing at the file just saved, so a later öffnen reads
                 ' the same file.
                 OpenFileDialog1.FileName = Dateiname
                 Text = "Kredite - Vorfälligkeitsentschädigungen und mehr " + Programmname + "     " + Dateiname
-            Else
-                datenänderung = geändert
             End If
         Catch ex As Exception
             MsgBox("Fehler: " + ex.Message)

@@ -107,6 +107,28 @@ Public Class GridDateiDruckTests
         Assert.Equal(vorher, nachher)
     End Sub
 
+    ' Saved and opened again, then a folder stands in the file's place: the next Speichern
+    ' fails, and a typed entry still counts as not saved (closing asks again).
+    <Fact>
+    Public Sub Fehlgeschlagenes_Speichern_lässt_die_Eingaben_ungespeichert()
+        Dim ungespeichert As New List(Of Boolean)
+        AufUI(Sub()
+                  For Each f As Form In {Gezeigt(Of dorvoRix.Form1)(), Gezeigt(Of dLL_Ratenkredit.Form1)()}
+                      MitDatei(f, "SpeichernUnterToolStripMenuItem1", "SaveFileDialog1", IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N")))
+                      Dim datei As String = Feld(f, "Dateiname")
+                      MitDatei(f, "ÖffnenToolStripMenuItem", "OpenFileDialog1", datei)
+                      IO.File.Delete(datei)
+                      IO.Directory.CreateDirectory(datei)
+                      Tippe(Feld(f, If(TypeOf f Is dorvoRix.Form1, "fgstilg", "fgRKredit")), 1, 1, "010124", "250,5")
+                      MitDialogen(Sub() Feld(f, "ToolStripButtonSpeichern").PerformClick(), Sub(d) d.Controls.OfType(Of Button)().First().PerformClick())
+                      ungespeichert.Add(Feld(f, "datenänderung"))
+                      Schließe(f)
+                      IO.Directory.Delete(datei)
+                  Next
+              End Sub)
+        Assert.Equal({True, True}, ungespeichert)
+    End Sub
+
     ' The settings file goes to a temp folder, which is removed afterwards; Professionell (the
     ' level of a first start) is set again at the end.
     <Fact>
