@@ -133,6 +133,7 @@ Public Class BerechnenButton
             End If
             GB_Diszins = Diszins.Value
             GB_combo5_index = Combo5.SelectedIndex
+            GB_combo5_Text = Combo5.Text
         End If
         datok = True
     End Sub

@@ -58,7 +58,7 @@ Partial Public Class Form1
             ElseIf BerechnenAktion = 5 Then
                 ' Format uses the current culture, so a Barwert of 12345.6 reads "12.345,60" under
                 ' German settings. BWZi gets five decimals, so 3.5 becomes "3,50000".
-                Kopfzeile = "&L" & Kopfzeile & vbCr & "Ratenkredit" & "  : Barwert : " & Format(Barwert, "###,#0.00") & " € / " & Format(BWZi, "###,#0.00000") & "% /" & Berechnen1.Combo5.Text
+                Kopfzeile = "&L" & Kopfzeile & vbCr & "Ratenkredit" & "  : Barwert : " & Format(Barwert, "###,#0.00") & " € / " & Format(BWZi, "###,#0.00000") & "% /" & GB_combo5_Text
                 Me.fgBarwerttableau.Cols(1).DataType = GetType(System.DateTime)
                 ExcelExport1.Excel_Export(fgBarwerttableau, Excel_Speicherort, True)
             ElseIf BerechnenAktion = 12 Then
@@ -243,7 +243,7 @@ Partial Public Class Form1
                         .Margins.Bottom = 180
                         .Landscape = True
                     End With
-                    Kopfzeile = Kopfzeile & vbLf & "Ratenkredit" & " : Barwert : " & Format(Barwert, "###,#0.00") & " € / " & Format(BWZi, "###,#0.00000") & "% /" & Berechnen1.Combo5.Text
+                    Kopfzeile = Kopfzeile & vbLf & "Ratenkredit" & " : Barwert : " & Format(Barwert, "###,#0.00") & " € / " & Format(BWZi, "###,#0.00000") & "% /" & GB_combo5_Text
                     If Druckart = 1 Then
                         Me.fgBarwerttableau.PrintGrid(docname, PrintGridFlags.ShowPrintDialog, Kopfzeile, Fußzeile)
                     Else

@@ -339,7 +339,7 @@ Partial Public Class Form1
 				ElseIf BerechnenAktion = 4 Then
 					Kopfzeile = Kopfzeile & Chr(10) & "Ratenkredit" & " : Effektivzinssatz : " & effzi & " % / " & effmethode
 				ElseIf BerechnenAktion = 5 Then
-					Kopfzeile = Kopfzeile & Chr(10) & "Ratenkredit" & " : Barwert : " & Format(Barwert, "###,#0.00") & " € / " & Format(BWZi, "###,#0.00000") & "% /" & Berechnen.Combo5.Text
+					Kopfzeile = Kopfzeile & Chr(10) & "Ratenkredit" & " : Barwert : " & Format(Barwert, "###,#0.00") & " € / " & Format(BWZi, "###,#0.00000") & "% /" & GB_combo5_Text
 				ElseIf BerechnenAktion = 12 Then
 					Kopfzeile = Kopfzeile & Chr(10) & "Ratenkredit"
 				ElseIf BerechnenAktion = 10 Then

@@ -123,6 +123,35 @@ Public Class ExportTests
         End Using
     End Sub
 
+    ' Ratenkredit's present-value table in Excel: the header names the method picked in the
+    ' Berechnen dialog.
+    <Fact>
+    Public Sub Ratenkredit_Barwert_in_Excel_nennt_die_gewählte_Methode()
+        Dim datei = Excel_Speicherort & ".xls"
+        IO.File.Delete(datei)
+        AufUI(Sub()
+                  Dim r As New dLL_Ratenkredit.Form1
+                  r.Show()
+                  Application.DoEvents()
+                  fgVW(23, 1) = ""
+                  MitDialogen(Sub() Feld(r, "Berechnen").PerformClick(),
+                              Sub(d)
+                                  If TypeOf d Is dLL_Ratenkredit.BerechnenButton Then
+                                      Feld(d, "rb5").Checked = True
+                                      Feld(d, "Combo5").SelectedIndex = 2
+                                      Feld(d, "OK_Button").PerformClick()
+                                  Else
+                                      d.Controls.OfType(Of Button)().First().PerformClick()
+                                  End If
+                              End Sub)
+                  MitDialogen(Sub() Feld(r, "TabelleToolStripMenuItem1").PerformClick(), Sub(d) d.Controls.OfType(Of Button)().First().PerformClick())
+                  r.Close()
+              End Sub)
+        Using s As New IO.FileStream(datei, IO.FileMode.Open)
+            Assert.EndsWith("% /AIDB ISMA", New HSSFWorkbook(s).GetSheetAt(0).Header.Left)
+        End Using
+    End Sub
+
     ' fgEfftableau: 904 payment rows, "*" on every 40th row; each page fits more than 40 rows, so
     ' the pages break at the marks alone, and each page has the footer.
     ' 001's effective-rate tableau (portrait) and 003's plan of 120 rates (landscape, whose rows
